@@ -528,7 +528,7 @@ Partial Public Class frm_Monitor
         If Not verschluesselt.Trim = "" Then
             entschluesselt = DecodeString(verschluesselt, "DECODE_KEY_PLACEHOLDER")
             aktuell = entschluesselt
-            Differenz = Math.Abs(Timer() - aktuell)
+            Differenz = Math.Abs(DateAndTime.Timer - aktuell)
 
             If Differenz > 10 Then
                 Hardlock.Licence.SoftwareKey = False

@@ -6,11 +6,6 @@ Partial Public Class frm_Monitor
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Recorded depth frames, one 640x480 array per slot, counted from 1; slot 0 is never filled by
-    ''' recording, loading or trimming.
-    ''' </summary>
-    Public VideoDepths()() As Short
-    ''' <summary>
     ''' Counts every AllFramesReady event, kept or not, so the modulo test can thin the stream.
     ''' </summary>
     Private t As Integer
