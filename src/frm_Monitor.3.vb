@@ -323,7 +323,9 @@ Partial Public Class frm_Monitor
 
         SetMinMaxDistance()
 
-        INI_Write_String("Distance", "DistanceHighUser", trkMaxDistance.Value.ToString)
+        ' Mono raises ValueChanged while InitializeComponent sets the slider up; only a shown form
+        ' stores the value, so the one kept in the INI file survives the start.
+        If Me.Visible Then INI_Write_String("Distance", "DistanceHighUser", trkMaxDistance.Value.ToString)
 
         If Not isRunning Then
             NotRunningDisplay()
@@ -356,7 +358,7 @@ Partial Public Class frm_Monitor
 
         SetMinMaxDistance()
 
-        INI_Write_String("Distance", "DistanceLowUser", trkMinDistance.Value.ToString)
+        If Me.Visible Then INI_Write_String("Distance", "DistanceLowUser", trkMinDistance.Value.ToString)
 
         If Not isRunning Then
             NotRunningDisplay()
