@@ -30,8 +30,9 @@ Public Module UiTest
                                  End Try
                              End Sub)
         ui.SetApartmentState(ApartmentState.STA)
+        ui.IsBackground = True
         ui.Start()
-        ui.Join()
+        If Not ui.Join(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("the test hangs in a dialog")
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
@@ -103,6 +104,7 @@ Public Module UiTest
 
         Private Sub clock_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles clock.Tick
             For Each dialog In Application.OpenForms.Cast(Of Form).ToArray()
+                If Not dialog.Visible Then known.Remove(dialog)
                 If pending.Count > 0 AndAlso Not known.Contains(dialog) AndAlso dialog.Visible Then
                     known.Add(dialog)
                     Seen.Add(dialog.Text & ": " & String.Join(" ", dialog.Controls.OfType(Of Label).Select(Function(l) l.Text)))
@@ -121,7 +123,7 @@ Public Module UiTest
     Public Function Press(ByVal caption As String, Optional ByVal typed As String = Nothing) As Action(Of Form)
         Return Sub(dialog)
                    If typed IsNot Nothing Then
-                       AllControls(dialog).First(Function(c) TypeOf c Is TextBox OrElse TypeOf c Is ComboBox).Text = typed
+                       AllControls(dialog).First(Function(c) TypeOf c Is TextBox OrElse TypeOf c Is ComboBox AndAlso DirectCast(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown).Text = typed
                    End If
                    AllControls(dialog).OfType(Of Button).First(Function(b) b.Text = caption).PerformClick()
                End Sub
