@@ -32,6 +32,7 @@ Public Class frm_Settings
         ' The stored index follows the item order Centimeters, Inches, Meters, Feet. Any value
         ' other than -1 to 3 makes SelectedIndex throw.
         cmbUnits.SelectedIndex = BodyScanK.INI.bas_INI_Function.INI_Read_Integer("Distance", "Units", 0)
+        chkUseSmoothing.Checked = BodyScanK.INI.bas_INI_Function.INI_Read_Boolean("Settings", "UseSmoothing", False)
         txtSmoothCount.Text = BodyScanK.INI.bas_INI_Function.INI_Read_Integer("Settings", "SmoothCount", 4)
         chkShowAdvanceVollbild.Checked = BodyScanK.INI.bas_INI_Function.INI_Read_Boolean("Settings", "AdvanceFullscreenFunctions", True)
         chkShowFlash.Checked = BodyScanK.INI.bas_INI_Function.INI_Read_Boolean("Settings", "FullscreenShowFlash", True)

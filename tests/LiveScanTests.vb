@@ -9,8 +9,8 @@ Public Class LiveScanTests
                        Assert.True(m.isRunning)
                        Assert.False(m.btnStart.Enabled)
                        Assert.True(m.btnRecord.Enabled)
-                       Assert.Equal(900S, m.depths(0))
-                       Assert.Equal(700S, m.depths(639 + 479 * 640))
+                       ' mirrored; smoothing averages the last frames, so wait until they are all this one
+                       Assert.True(WaitFor(Function() m.depths(0) = 900 AndAlso m.depths(639 + 479 * 640) = 700), m.depths(0) & " " & m.depths(639 + 479 * 640))
                        Assert.NotNull(m.imgDisplay.Image)
 
                        m.btnPause.PerformClick()

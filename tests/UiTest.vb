@@ -18,21 +18,24 @@ Public Module UiTest
         Environment.SetEnvironmentVariable("KINECT_STANDIN_DIR", Nothing)
         Environment.SetEnvironmentVariable("WIIMOTE_STANDIN_FILE", Nothing)
         Dim failure As Exception = Nothing
+        Dim unhandled As ThreadExceptionEventHandler = Sub(sender, e) If failure Is Nothing Then failure = e.Exception
         Dim ui As New Thread(Sub()
+                                 AddHandler Application.ThreadException, unhandled
                                  Try
                                      test()
                                  Catch ex As Exception
-                                     failure = ex
+                                     If failure Is Nothing Then failure = ex
                                  Finally
                                      For Each open In Application.OpenForms.Cast(Of Form).ToArray()
                                          open.Dispose()
                                      Next
+                                     RemoveHandler Application.ThreadException, unhandled
                                  End Try
                              End Sub)
         ui.SetApartmentState(ApartmentState.STA)
         ui.IsBackground = True
         ui.Start()
-        If Not ui.Join(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("the test hangs in a dialog")
+        If Not ui.Join(TimeSpan.FromMinutes(1)) Then Throw New TimeoutException("the test hangs in a dialog: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.Text)), failure)
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
@@ -94,6 +97,7 @@ Public Module UiTest
         Private ReadOnly known As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
         Private WithEvents clock As New Windows.Forms.Timer With {.Interval = 50}
         Public ReadOnly Seen As New List(Of String)
+        Private failure As Exception
 
         Public Sub New(ByVal ParamArray answers() As Action(Of Form))
             For Each answer In answers
@@ -104,17 +108,28 @@ Public Module UiTest
 
         Private Sub clock_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles clock.Tick
             For Each dialog In Application.OpenForms.Cast(Of Form).ToArray()
-                If Not dialog.Visible Then known.Remove(dialog)
                 If pending.Count > 0 AndAlso Not known.Contains(dialog) AndAlso dialog.Visible Then
                     known.Add(dialog)
+                    AddHandler dialog.VisibleChanged, Sub() If Not dialog.Visible Then known.Remove(dialog)
                     Seen.Add(dialog.Text & ": " & String.Join(" ", dialog.Controls.OfType(Of Label).Select(Function(l) l.Text)))
-                    pending.Dequeue()(dialog)
+                    ' Posted rather than run inside Tick: Mono raises no Tick while one runs, and an
+                    ' answer may open the next dialog.
+                    Dim answer = pending.Dequeue()
+                    dialog.BeginInvoke(New MethodInvoker(Sub()
+                                                             Try
+                                                                 answer(dialog)
+                                                             Catch ex As Exception
+                                                                 If failure Is Nothing Then failure = ex
+                                                                 dialog.Close()
+                                                             End Try
+                                                         End Sub))
                 End If
             Next
         End Sub
 
         Public Sub Dispose() Implements IDisposable.Dispose
             clock.Stop()
+            If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
             Assert.True(pending.Count = 0, pending.Count & " dialog(s) did not open; seen: " & String.Join(" | ", Seen))
         End Sub
     End Class
