@@ -700,7 +700,7 @@ Namespace Renrotor
             If IsNothing(Field) Then Return False
 
             Dim NewDepth(640, 480) As Short
-            Dim Depth As Short
+            Dim Depth As Integer
             Dim x, y, PointCounter As Integer
 
             For x = 0 To 640 - 1
