@@ -5,11 +5,13 @@ Public Class FunctionRuleTests
 
     <Fact>
     Public Sub MapRainbowColor_RunsFromRedOverYellowGreenAndCyanToBlue()
-        Assert.Equal(Color.FromArgb(255, 0, 0), MapRainbowColor(-5, 0, 1023))    ' below the red end
-        Assert.Equal(Color.FromArgb(255, 100, 0), MapRainbowColor(100, 0, 1023))
-        Assert.Equal(Color.FromArgb(211, 255, 0), MapRainbowColor(300, 0, 1023))
-        Assert.Equal(Color.FromArgb(0, 255, 88), MapRainbowColor(600, 0, 1023))
-        Assert.Equal(Color.FromArgb(0, 123, 255), MapRainbowColor(900, 0, 1023))
+        ' Red at the far end, blue at 0, as the rainbow layer calls it.
+        Assert.Equal(Color.FromArgb(255, 100, 0), MapRainbowColor(923, 1023, 0))
+        Assert.Equal(Color.FromArgb(255, 255, 0), MapRainbowColor(768, 1023, 0))    ' the red band's last step
+        Assert.Equal(Color.FromArgb(211, 255, 0), MapRainbowColor(723, 1023, 0))
+        Assert.Equal(Color.FromArgb(0, 255, 88), MapRainbowColor(423, 1023, 0))
+        Assert.Equal(Color.FromArgb(0, 123, 255), MapRainbowColor(123, 1023, 0))
+        Assert.Equal(Color.FromArgb(0, 0, 255), MapRainbowColor(-5, 1023, 0))     ' below 0 counts as 0
     End Sub
 
     <Fact>

@@ -312,6 +312,7 @@ Public Class MonitorViewTests
                        m.Button1.PerformClick()
                        Assert.Equal(3710S, m.depths(101 + 101 * 640))   ' (8 * 3700 + 3790) / 9
                        Assert.Equal(3722S, m.depths(100 + 100 * 640))   ' four in range: 14890 / 4
+                       Assert.Equal(3722S, m.depths(102 + 102 * 640))
                        Assert.Equal(0S, m.depths(99 + 100 * 640))
                    End Sub)
     End Sub
