@@ -25,7 +25,7 @@ Public Class frm_Combine
 
         Dim width As Integer = 640 * INI_Read_Integer("Combine", "XFactor", 100) / 100
         Dim height As Integer = 480 * INI_Read_Integer("Combine", "YFactor", 100) / 100
-        Dim a As New Bitmap(640, 480, Imaging.PixelFormat.Format24bppRgb)
+        Dim a As New Bitmap(640, 480, Imaging.PixelFormat.Format32bppRgb)
         Using g As Graphics = Graphics.FromImage(a)
             g.DrawImage(frm_Monitor.LivePicture, 320 - width \ 2, 240 - height \ 2, width, height)
         End Using
@@ -37,7 +37,7 @@ Public Class frm_Combine
         For y = 0 To 479
             For x = 0 To 639
                 If Not (depths(x + y * 640) < MaxDistanceThreshold And depths(x + y * 640) > MinDistanceThreshold) Then
-                    Dim Datenposition As Integer = y * bmData.Stride + x * 3
+                    Dim Datenposition As Integer = y * bmData.Stride + x * 4
                     rgbValues(Datenposition) = 0
                     rgbValues(Datenposition + 1) = 0
                     rgbValues(Datenposition + 2) = 20

@@ -54,15 +54,16 @@ Partial Public Class frm_Monitor
         ' Hole den Speicher des live-Bildes:
         ' so wie WriteDepthToPicture()
 
-        a = New Bitmap(640, 480, Imaging.PixelFormat.Format24bppRgb)
+        ' 32 bits a pixel: Mono's libgdiplus shows no 24-bit bitmap in a picture box.
+        a = New Bitmap(640, 480, Imaging.PixelFormat.Format32bppRgb)
         rec = New Rectangle(0, 0, a.Width, a.Height)
         bmData = a.LockBits(rec, Imaging.ImageLockMode.ReadWrite, a.PixelFormat)
         ptr = bmData.Scan0
         'Byteanzahl des Bildes feststellen
-        ' stride ist die 1. Dimension des Bytearrays (width*3 + padding)
+        ' stride ist die 1. Dimension des Bytearrays (width*4)
         i = Math.Abs(bmData.Stride) * a.Height
-        ' Stride is width * 3 rounded up to a multiple of 4; for 640 pixels that is exactly 1920,
-        ' so the buffer is 921600 bytes and the offsets below can use width * 3 without padding.
+        ' Stride is width * 4 = 2560, so the buffer is 1228800 bytes and the offsets below can use
+        ' width * 4 without padding.
         Dim rgbValues(i - 1) As Byte
 
         'Kopiere die Originaldaten als Bytearray in img
@@ -86,8 +87,8 @@ Partial Public Class frm_Monitor
                 r = test Mod 100
 
                 ' Die Speicheradresse des gewünschten Pixels berechnen
-                ' Bytes pro Pixel ist 3 bei 24-Bit-Bildern
-                Datenposition = (yin * a.Width + xin) * 3   ' durch Datentyp "byte" bereits *3 umgerechnet
+                ' Bytes pro Pixel ist 4 bei 32-Bit-Bildern
+                Datenposition = (yin * a.Width + xin) * 4   ' durch Datentyp "byte" bereits *4 umgerechnet
                 rgbValues(Datenposition) = Int(r)       ' B
                 rgbValues(Datenposition + 1) = Int(g)   ' G
                 rgbValues(Datenposition + 2) = Int(b)   ' R
@@ -192,7 +193,8 @@ Partial Public Class frm_Monitor
         ' No frame received yet; nothing is drawn.
         If IsNothing(depths) Then Exit Sub
 
-        a = New Bitmap(640, 480, Imaging.PixelFormat.Format24bppRgb)
+        ' 32 bits a pixel, as in RecordFunction_Array.
+        a = New Bitmap(640, 480, Imaging.PixelFormat.Format32bppRgb)
         rec = New Rectangle(0, 0, a.Width, a.Height)
         bmData = a.LockBits(rec, Imaging.ImageLockMode.ReadWrite, a.PixelFormat)
         Dim HighlightShadow As Integer = trkHighLight.Value
@@ -270,7 +272,7 @@ Partial Public Class frm_Monitor
                 End Select
 
                 ' Pixel (byteweise)schreiben im RAM
-                Datenposition = (yi * a.Width + xi) * 3
+                Datenposition = (yi * a.Width + xi) * 4
                 ' Conversion to Byte throws on values outside 0 to 255, so each style must keep r,
                 ' g and b in that range.
                 rgbValues(Datenposition) = Int(b)
@@ -292,7 +294,7 @@ Partial Public Class frm_Monitor
                         b = 0
                         g = tempWert
                         r = tempWert
-                        Datenposition = (yi * a.Width + xi) * 3
+                        Datenposition = (yi * a.Width + xi) * 4
                         rgbValues(Datenposition) = CType(Int(b), Byte) '  Blau
                         rgbValues(Datenposition + 1) = CType(Int(g), Byte)  ' Grün
                         rgbValues(Datenposition + 2) = CType(Int(r), Byte) '  Rot

@@ -361,7 +361,7 @@ Public Class frm_Vollbild
     Private Sub Profil_Zeigen()
         Static busy As Boolean
         If busy Then Exit Sub
-        Dim bitmap1 = New Bitmap(640, 480, Imaging.PixelFormat.Format24bppRgb)
+        Dim bitmap1 = New Bitmap(640, 480, Imaging.PixelFormat.Format32bppRgb)
         Dim ColorY As Integer
         If PictureProfile = 2 Then
             bitmap1 = New Bitmap(imgDisplay.Image)
