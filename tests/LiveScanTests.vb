@@ -19,4 +19,17 @@ Public Class LiveScanTests
                    End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Start_WithoutCamera_AsksToConnectItAndDoesNotRun()
+        OnUiThread(Sub()
+                       Dim m = StartMonitor(NewFolder())
+                       Using New Answers(Press("OK"), Press("OK"))
+                           m.btnStart.PerformClick()
+                       End Using
+                       Assert.False(m.isRunning)
+                       Assert.False(m.btnRecord.Enabled)
+                       Assert.Null(m.nui)
+                   End Sub)
+    End Sub
+
 End Class
