@@ -181,6 +181,7 @@ Partial Public Class frm_Monitor
                 Next
             Next
         Next
+        r = r.Clone()
         For x = 1 To 639
             For y = 1 To 479
                 If DepthMean(x + y * 640) > 0 Then
