@@ -70,8 +70,9 @@ Partial Public Class frm_Monitor
 
     Private Sub VideoAllFramesReady(sender As Object, e As AllFramesReadyEventArgs)
         t += 1
-        ' With VideoFrameRate 2, only events 2, 4, 6 and so on store a frame.
-        If t Mod VideoFrameRate = 0 Then
+        ' With VideoFrameRate 2, only events 2, 4, 6 and so on store a frame; setting 3 (7.5 fps)
+        ' keeps every 4th.
+        If t Mod If(VideoFrameRate = 3, 4, VideoFrameRate) = 0 Then
             VideoTopicalFrame += 1
             ' Once the buffer is full the counter steps back to the last valid slot, so
             ' VideoTopicalFrame ends equal to VideoMaxFrames.

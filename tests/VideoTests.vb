@@ -51,6 +51,55 @@ Public Class VideoTests
                    End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Video_SaveAndLoad_GiveTheFramesBackInOrder()
+        OnUiThread(Sub()
+                       ThreeFrames()
+                       Dim target = NewFolder()
+                       WriteIni("[Video]", "RecordTime=1", "[Settings]", "ExportPath=" & target)
+                       Dim m = StartMonitor(NewFolder())
+                       m.btnVideo.PerformClick()
+                       m.btnVideoStart.PerformClick()
+                       Assert.True(WaitFor(Function() m.btnVideoStart.Enabled))
+                       m.sbVideo.Value = 4
+                       m.cutHigh.PerformClick()
+                       Dim recorded = Enumerable.Range(1, 4).Select(Function(i) m.VideoDepths(i).ToArray()).ToList()
+                       Using New Answers(Press("OK"), Press("OK", typed:="clip"))
+                           m.btnVideoSave.PerformClick()
+                       End Using
+                       For i = 1 To 4
+                           rename(target & "\clip" & i.ToString("0000") & ".jpg", target & "clip" & i.ToString("0000") & ".jpg")
+                       Next
+                       Assert.Equal({"clip.r3v", "clip0001.jpg", "clip0002.jpg", "clip0003.jpg", "clip0004.jpg"}, Directory.GetFiles(target).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
+
+                       m.sbVideo.Value = 2
+                       m.cutLow.PerformClick()
+                       Using New Answers(Open(target & "clip.r3v"))
+                           m.btnVideoLoad.PerformClick()
+                       End Using
+                       Assert.Equal("1 / 4", Find(Of Label)(m, "lblFrame").Text)
+                       For i = 1 To 4
+                           Assert.Equal(recorded(i - 1), m.VideoDepths(i))
+                           m.sbVideo.Value = i
+                           Assert.InRange(CInt(m.LivePicture.GetPixel(320, 240).R), {40, 120, 240, 40}(i - 1) - 8, {40, 120, 240, 40}(i - 1) + 8)
+                       Next
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Video_Fps3_KeepsEveryFourthFrame()
+        OnUiThread(Sub()
+                       ThreeFrames()
+                       WriteIni("[Video]", "RecordTime=1", "FPS=3")
+                       Dim m = StartMonitor(NewFolder())
+                       m.btnVideo.PerformClick()
+                       m.btnVideoStart.PerformClick()
+                       Assert.True(WaitFor(Function() m.btnVideoStart.Enabled))
+                       Assert.Equal("1 / 8", Find(Of Label)(m, "lblFrame").Text)
+                       Assert.Equal({700S, 750S, 900S, 700S, 750S, 900S, 700S, 750S}, Enumerable.Range(1, 8).Select(Function(i) m.VideoDepths(i)(P)))
+                   End Sub)
+    End Sub
+
     ''' <summary>Points the camera stand-in at three frames (depth 700, 750, 900 with 20 more on the
     ''' left half; colour red 40, 120, 240) that it plays in turn.</summary>
     Private Shared Function ThreeFrames() As String
@@ -60,6 +109,22 @@ Public Class VideoTests
         WriteDepthFrame(frames, "frame3", Function(x, y) 900 + If(x < 320, 20, 0))
         WriteColorFrame(frames, "frame3", Color.FromArgb(240, 0, 0))
         Return frames
+    End Function
+
+    ''' <summary>Answers an OpenFileDialog: types the path into its file-name box (Press would pick the
+    ''' "Files of type" list, which comes first when the dialog has a filter) and presses Open.</summary>
+    Private Shared Function Open(ByVal fullPath As String) As Action(Of Form)
+        Return Sub(dialog)
+                   AllControls(dialog).OfType(Of ComboBox).First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = fullPath
+                   AllControls(dialog).OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>Renames a file by its raw name. libgdiplus gets the program's picture path with its "\"
+    ''' unmapped by MONO_IOMAP and writes "\clip0001.jpg"; this gives such files the names that the
+    ''' program (through MONO_IOMAP) reads back.</summary>
+    <Runtime.InteropServices.DllImport("libc")>
+    Private Shared Function rename(ByVal oldPath As String, ByVal newPath As String) As Integer
     End Function
 
     Private Shared Sub Key(ByVal form As Form, ByVal code As Keys)
