@@ -340,7 +340,7 @@ Public Class frm_Vollbild
             ' text.
             Try
                 If frm_Monitor.depths(XPos + YPos * 640) > 0 Then
-                    lblCoordinates.Text = CStr(frm_Monitor.depths(XPos + YPos * 640) / CDbl(10.ToString("0.0"))) & " cm"
+                    lblCoordinates.Text = (frm_Monitor.depths(XPos + YPos * 640) / 10).ToString("0.0") & " cm"
                 Else
                     lblCoordinates.Text = ""
                 End If
