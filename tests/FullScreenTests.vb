@@ -90,6 +90,131 @@ Public Class FullScreenTests
                    End Sub)
     End Sub
 
+    <Fact>
+    Public Sub FullScreen_RestartsAutoReStartSecondsAfterPause()
+        OnUiThread(Sub()
+                       Camera(Function(x, y) 800)
+                       WriteIni("[Settings]", "AutoReStart=1")
+                       Dim m = StartMonitor(NewFolder())
+                       Using New Answers(Sub(d)
+                                             Dim v = DirectCast(d, frm_Vollbild)
+                                             v.btnStart.PerformClick()
+                                             v.btnPause.PerformClick()
+                                             Dim paused = DateTime.Now
+                                             Assert.False(m.isRunning)
+                                             Assert.True(WaitFor(Function() m.isRunning, 5), "no restart")
+                                             Assert.InRange((DateTime.Now - paused).TotalSeconds, 0.9, 3)
+                                             Assert.False(v.btnStart.Enabled)
+                                             v.btnAbbrechen.PerformClick()
+                                         End Sub)
+                           m.btnVollbild.PerformClick()
+                       End Using
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FullScreen_ClipboardBmiText_CountsDownToTheReport()
+        OnUiThread(Sub()
+                       WriteIni("[Settings]", "BMIReportAuto=2", "BMIReportDisplay=1")
+                       Dim m = StartMonitor(NewFolder())
+                       Assert.NotNull(m.imgDisplay.Image)
+                       Dim report As frm_FlashReport = Nothing
+                       Dim shown As String = Nothing
+                       Dim opened As DateTime
+                       Using New Answers(Sub(d)
+                                             Dim v = DirectCast(d, frm_Vollbild)
+                                             Using New Answers(Sub(r)
+                                                                   report = DirectCast(r, frm_FlashReport)
+                                                                   opened = DateTime.Now
+                                                                   Dim guard As New Windows.Forms.Timer With {.Interval = 4000, .Enabled = True}
+                                                                   AddHandler guard.Tick, Sub()
+                                                                                              guard.Stop()
+                                                                                              r.Close()
+                                                                                          End Sub
+                                                                   shown = String.Join(" / ", report.lblWeight.Text, report.lblHeight.Text, report.lblBMI.Text)
+                                                                   Assert.Same(m.imgDisplay.Image, report.imgScan.Image)
+                                                               End Sub)
+                                                 Clipboard.SetText("72.5 kg | 1.80 m | BMI 22.4")
+                                                 Assert.True(WaitFor(Function() v.lblClipboard.Text = "72.5~1.80~22.4", 5))
+                                                 Assert.False(Clipboard.ContainsText())
+                                                 Assert.Equal("Report" & vbCrLf & "(2)", v.btnReport.Text)
+                                                 Assert.True(WaitFor(Function() v.btnReport.Text = "Report" & vbCrLf & "(1)", 5))
+                                                 Assert.Null(report)
+                                                 Assert.True(WaitFor(Function() report IsNot Nothing AndAlso Not report.Visible, 5), "the report did not open")
+                                                 Assert.InRange((DateTime.Now - opened).TotalSeconds, 0.8, 3.5)
+                                             End Using
+                                             Assert.Equal("Weight: 72.5 kg / Height: 1.80 m / BMI: 22.4", shown)
+                                             Assert.Equal("Report", v.btnReport.Text)
+                                             v.btnAbbrechen.PerformClick()
+                                         End Sub)
+                           m.btnVollbild.PerformClick()
+                       End Using
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FullScreen_ClipboardText_TakenOnlyWithBmiAndTwoBars_CountdownOnlyWithBmiReportAuto()
+        OnUiThread(Sub()
+                       Dim m = StartMonitor(NewFolder())
+                       Using New Answers(Sub(d)
+                                             Dim v = DirectCast(d, frm_Vollbild)
+                                             Clipboard.SetText("72.5 kg | 1.80 m | 22.4")
+                                             Pump(1500)
+                                             Assert.Equal("72.5 kg | 1.80 m | 22.4", Clipboard.GetText())
+
+                                             Clipboard.SetText("72.5 kg | BMI 22.4")
+                                             Assert.True(WaitFor(Function() Not Clipboard.ContainsText(), 5))
+                                             Assert.Equal("lblClipboard", v.lblClipboard.Text)
+
+                                             Clipboard.SetText("72.5 kg | 1.80 m | BMI 22.4")
+                                             Assert.True(WaitFor(Function() v.lblClipboard.Text = "72.5~1.80~22.4", 5))
+                                             Assert.Equal({"72.5", "1.80", "22.4"}, {diet_kg, diet_height, diet_bmi})
+                                             Assert.Equal("Report", v.btnReport.Text)
+                                             v.btnAbbrechen.PerformClick()
+                                         End Sub)
+                           m.btnVollbild.PerformClick()
+                       End Using
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FullScreen_DietMode_ShowsTheFlashMovie_ClosesOnlyOnTheCode()
+        OnUiThread(Sub()
+                       WriteIni("[Settings]", "FullscreenBMIFlash=True")
+                       Dim m = StartMonitor(NewFolder())
+                       Dim movie = Path.Combine(Folder, "flashBMI.swf")
+                       diet_insoles = True
+                       Try
+                           Using New Answers(Sub(d)
+                                                 Dim v = DirectCast(d, frm_Vollbild)
+                                                 Assert.True(v.Flash.Visible)
+                                                 Assert.Equal(400, v.imgDisplay.Top)
+                                                 Assert.True(v.imgReal.Visible)
+                                                 Assert.False(v.btnSave.Visible)
+                                                 Assert.True(WaitFor(Function() v.Flash.Movie IsNot Nothing))
+                                                 Assert.Equal(Folder & "\flashCI.swf", v.Flash.Movie)
+                                                 File.WriteAllText(movie, "")
+                                                 v.Invalidate()
+                                                 Assert.True(WaitFor(Function() v.Flash.Movie = Folder & "\flashBMI.swf", 5))
+
+                                                 Using New Answers(Press("OK", typed:="1234"))
+                                                     v.btnAbbrechen.PerformClick()
+                                                 End Using
+                                                 Assert.True(v.Visible)
+                                                 Using New Answers(Press("OK", typed:="0000"))
+                                                     v.btnAbbrechen.PerformClick()
+                                                 End Using
+                                             End Sub)
+                               m.btnVollbild.PerformClick()
+                           End Using
+                           Assert.False(frm_Vollbild_IsVisible)
+                       Finally
+                           diet_insoles = False
+                           File.Delete(movie)
+                       End Try
+                   End Sub)
+    End Sub
+
     ''' <summary>Raises a control's protected On... method, for events that only a user's mouse raises.</summary>
     Private Shared Sub Raise(ByVal target As Control, ByVal method As String, ByVal e As EventArgs)
         target.GetType().GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
