@@ -223,8 +223,8 @@ Partial Public Class frm_Monitor
     Public Sub btnMin_Click(sender As System.Object, e As System.EventArgs) Handles btnMin.Click
         Dim t() As Short
         ' m starts at zero, so on a pixel's first in-range frame the Else branch seeds it with
-        ' TopicalDistanceMax; later in-range frames can then lower it. E.g. with maximum 2000,
-        ' frames 1200, 1100, 1150 end at 1100.
+        ' that frame's depth; later in-range frames can then lower it. E.g. frames 1100, 1200,
+        ' 1150 end at 1100.
         Dim m(307200) As Short
         Dim x As Integer
         Dim y As Integer
@@ -237,7 +237,7 @@ Partial Public Class frm_Monitor
                         If t(x + y * 640) < m(x + y * 640) Then
                             m(x + y * 640) = t(x + y * 640)
                         Else
-                            If m(x + y * 640) = 0 Then m(x + y * 640) = TopicalDistanceMax
+                            If m(x + y * 640) = 0 Then m(x + y * 640) = t(x + y * 640)
                         End If
                     End If
                 Next
