@@ -1,0 +1,135 @@
+Public Class VideoTests
+
+    ''' <summary>Pixel (10, 10), where the stand-in's frames hold 700, 750 and 1100 once mirrored.</summary>
+    Private Const P As Integer = 10 + 10 * 640
+
+    <Fact>
+    Public Sub Video_RecordsBrowsesCutsAndAverages()
+        OnUiThread(Sub()
+                       ThreeFrames()
+                       WriteIni("[Video]", "RecordTime=1", "FPS=1")
+                       Dim m = StartMonitor(NewFolder())
+                       Dim frame = Find(Of Label)(m, "lblFrame")
+                       m.btnVideo.PerformClick()
+                       Assert.True(m.grpVideo.Visible)
+
+                       Key(m, Keys.PageDown)
+                       Assert.True(m.lbl_Recording.Visible)
+                       Assert.True(WaitFor(Function() m.btnVideoStart.Enabled), "the recording did not stop when full")
+                       Assert.Equal("1 / 30", frame.Text)
+                       Assert.Equal({700S, 750S, 1100S, 700S, 1100S}, {1, 2, 3, 4, 30}.Select(Function(i) m.VideoDepths(i)(P)))
+                       Assert.Equal(700S, m.depths(P))
+
+                       Key(m, Keys.OemPeriod)
+                       Assert.Equal(725S, m.depths(P))
+                       m.btnMax.PerformClick()
+                       Assert.Equal(750S, m.depths(P))
+                       m.sbVideo.Value = 30
+                       Assert.Equal(1100S, m.depths(P))
+
+                       m.sbVideo.Value = 4
+                       Assert.Equal("4 / 30", frame.Text)
+                       Assert.Equal(700S, m.depths(P))
+                       m.cutLow.PerformClick()
+                       Assert.Equal("1 / 26", frame.Text)
+                       Assert.Equal(750S, m.depths(P))
+                       m.sbVideo.Value = 2
+                       m.cutHigh.PerformClick()
+                       Assert.Equal("2 / 2", frame.Text)
+                       Assert.Equal(1100S, m.depths(P))
+                       m.btnAverage.PerformClick()
+                       Assert.Equal(750S, m.depths(P))
+                       m.btnMin.PerformClick()
+                       Assert.Equal(750S, m.depths(P))
+
+                       Key(m, Keys.PageDown)
+                       Assert.True(WaitFor(Function() m.pbStatus.Value >= 3))
+                       Key(m, Keys.PageUp)
+                       Assert.True(m.btnVideoStart.Enabled)
+                       Assert.False(m.lbl_Recording.Visible)
+                       Assert.InRange(m.pbStatus.Value, 3, 29)
+                       Assert.Equal("1 / " & m.pbStatus.Value, frame.Text)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Video_SaveAndLoad_GiveTheFramesBackInOrder()
+        OnUiThread(Sub()
+                       ThreeFrames()
+                       Dim target = NewFolder()
+                       WriteIni("[Video]", "RecordTime=1", "[Settings]", "ExportPath=" & target)
+                       Dim m = StartMonitor(NewFolder())
+                       m.btnVideo.PerformClick()
+                       m.btnVideoStart.PerformClick()
+                       Assert.True(WaitFor(Function() m.btnVideoStart.Enabled))
+                       m.sbVideo.Value = 4
+                       m.cutHigh.PerformClick()
+                       Dim recorded = Enumerable.Range(1, 4).Select(Function(i) m.VideoDepths(i).ToArray()).ToList()
+                       Using New Answers(Press("OK"), Press("OK", typed:="clip"))
+                           m.btnVideoSave.PerformClick()
+                       End Using
+                       For i = 1 To 4
+                           rename(target & "\clip" & i.ToString("0000") & ".jpg", target & "clip" & i.ToString("0000") & ".jpg")
+                       Next
+                       Assert.Equal({"clip.r3v", "clip0001.jpg", "clip0002.jpg", "clip0003.jpg", "clip0004.jpg"}, Directory.GetFiles(target).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
+
+                       m.sbVideo.Value = 2
+                       m.cutLow.PerformClick()
+                       Using New Answers(Open(target & "clip.r3v"))
+                           m.btnVideoLoad.PerformClick()
+                       End Using
+                       Assert.Equal("1 / 4", Find(Of Label)(m, "lblFrame").Text)
+                       For i = 1 To 4
+                           Assert.Equal(recorded(i - 1), m.VideoDepths(i))
+                           m.sbVideo.Value = i
+                           Assert.InRange(CInt(m.LivePicture.GetPixel(320, 240).R), {40, 120, 240, 40}(i - 1) - 8, {40, 120, 240, 40}(i - 1) + 8)
+                       Next
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Video_Fps3_KeepsEveryFourthFrame()
+        OnUiThread(Sub()
+                       ThreeFrames()
+                       WriteIni("[Video]", "RecordTime=1", "FPS=3")
+                       Dim m = StartMonitor(NewFolder())
+                       m.btnVideo.PerformClick()
+                       m.btnVideoStart.PerformClick()
+                       Assert.True(WaitFor(Function() m.btnVideoStart.Enabled))
+                       Assert.Equal("1 / 8", Find(Of Label)(m, "lblFrame").Text)
+                       Assert.Equal({700S, 750S, 1100S, 700S, 750S, 1100S, 700S, 750S}, Enumerable.Range(1, 8).Select(Function(i) m.VideoDepths(i)(P)))
+                   End Sub)
+    End Sub
+
+    ''' <summary>Points the camera stand-in at three frames that it plays in turn: depth 700, 750 and
+    ''' 1100 (beyond the default range 600 - 1000), 20 more on the left half; colour red 40, 120, 240.</summary>
+    Private Shared Function ThreeFrames() As String
+        Dim frames = Camera(Function(x, y) 700 + If(x < 320, 20, 0), Color.FromArgb(40, 0, 0))
+        WriteDepthFrame(frames, "frame2", Function(x, y) 750 + If(x < 320, 20, 0))
+        WriteColorFrame(frames, "frame2", Color.FromArgb(120, 0, 0))
+        WriteDepthFrame(frames, "frame3", Function(x, y) 1100 + If(x < 320, 20, 0))
+        WriteColorFrame(frames, "frame3", Color.FromArgb(240, 0, 0))
+        Return frames
+    End Function
+
+    ''' <summary>Answers an OpenFileDialog: types the path into its file-name box (Press would pick the
+    ''' "Files of type" list, which comes first when the dialog has a filter) and presses Open.</summary>
+    Private Shared Function Open(ByVal fullPath As String) As Action(Of Form)
+        Return Sub(dialog)
+                   AllControls(dialog).OfType(Of ComboBox).First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = fullPath
+                   AllControls(dialog).OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>Renames a file by its raw name. libgdiplus gets the program's picture path with its "\"
+    ''' unmapped by MONO_IOMAP and writes "\clip0001.jpg"; this gives such files the names that the
+    ''' program (through MONO_IOMAP) reads back.</summary>
+    <Runtime.InteropServices.DllImport("libc")>
+    Private Shared Function rename(ByVal oldPath As String, ByVal newPath As String) As Integer
+    End Function
+
+    Private Shared Sub Key(ByVal form As Form, ByVal code As Keys)
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(form, {New KeyEventArgs(code)})
+    End Sub
+
+End Class
