@@ -269,12 +269,13 @@ Partial Public Class frm_Monitor
 
         aFile = InputBox("Please input Filename", "Renrotor")
         If Trim(aFile) = "" Then Exit Sub
-        ' The separator is added only when the chosen folder does not already end in "\", as a
-        ' drive root does.
-        If fld.SelectedPath.ToString().Substring(Len(fld.SelectedPath.ToString()) - 1) = "\" Then
+        ' The separator is added only when the chosen folder does not already end in it, as a
+        ' drive root does. It is the system's, because pic.Save below gets the path as it stands
+        ' (under Mono a "\" would become part of the file name).
+        If fld.SelectedPath.ToString().Substring(Len(fld.SelectedPath.ToString()) - 1) = IO.Path.DirectorySeparatorChar Then
             aFile = fld.SelectedPath & aFile
         Else
-            aFile = fld.SelectedPath & "\" & aFile
+            aFile = fld.SelectedPath & IO.Path.DirectorySeparatorChar & aFile
         End If
         Dim i As Integer
         Dim pic As Image

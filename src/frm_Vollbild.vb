@@ -24,9 +24,10 @@ Public Class frm_Vollbild
     ''' </summary>
     Public PictureProfile As Integer = 0
     Private Sub frmVollbild_FormClosed(sender As System.Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        ' Cancels a pending auto-report, and clears the clipboard so weight/height/BMI text is not
-        ' read again after closing.
+        ' Cancels a pending auto-report and auto restart, and clears the clipboard so
+        ' weight/height/BMI text is not read again after closing.
         btnReport.Tag = -1
+        TimerRestart.Stop()
         Clipboard.Clear()
         frm_Vollbild_IsVisible = False
     End Sub

@@ -105,10 +105,14 @@ Public Class FullScreenTests
                                              Assert.True(WaitFor(Function() m.isRunning, 5), "no restart")
                                              Assert.InRange((DateTime.Now - paused).TotalSeconds, 0.9, 3)
                                              Assert.False(v.btnStart.Enabled)
+                                             v.btnPause.PerformClick()
                                              v.btnAbbrechen.PerformClick()
                                          End Sub)
                            m.btnVollbild.PerformClick()
                        End Using
+                       ' closed, the full screen restarts nothing
+                       Pump(2000)
+                       Assert.False(m.isRunning)
                    End Sub)
     End Sub
 

@@ -68,14 +68,11 @@ Public Class VideoTests
                        Using New Answers(Press("OK"), Press("OK", typed:="clip"))
                            m.btnVideoSave.PerformClick()
                        End Using
-                       For i = 1 To 4
-                           rename(target & "\clip" & i.ToString("0000") & ".jpg", target & "clip" & i.ToString("0000") & ".jpg")
-                       Next
                        Assert.Equal({"clip.r3v", "clip0001.jpg", "clip0002.jpg", "clip0003.jpg", "clip0004.jpg"}, Directory.GetFiles(target).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
 
                        m.sbVideo.Value = 2
                        m.cutLow.PerformClick()
-                       Using New Answers(Open(target & "clip.r3v"))
+                       Using New Answers(Press("Open", typed:=target & "clip.r3v"))
                            m.btnVideoLoad.PerformClick()
                        End Using
                        Assert.Equal("1 / 4", Find(Of Label)(m, "lblFrame").Text)
@@ -110,22 +107,6 @@ Public Class VideoTests
         WriteDepthFrame(frames, "frame3", Function(x, y) 1100 + If(x < 320, 20, 0))
         WriteColorFrame(frames, "frame3", Color.FromArgb(240, 0, 0))
         Return frames
-    End Function
-
-    ''' <summary>Answers an OpenFileDialog: types the path into its file-name box (Press would pick the
-    ''' "Files of type" list, which comes first when the dialog has a filter) and presses Open.</summary>
-    Private Shared Function Open(ByVal fullPath As String) As Action(Of Form)
-        Return Sub(dialog)
-                   AllControls(dialog).OfType(Of ComboBox).First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = fullPath
-                   AllControls(dialog).OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
-               End Sub
-    End Function
-
-    ''' <summary>Renames a file by its raw name. libgdiplus gets the program's picture path with its "\"
-    ''' unmapped by MONO_IOMAP and writes "\clip0001.jpg"; this gives such files the names that the
-    ''' program (through MONO_IOMAP) reads back.</summary>
-    <Runtime.InteropServices.DllImport("libc")>
-    Private Shared Function rename(ByVal oldPath As String, ByVal newPath As String) As Integer
     End Function
 
     Private Shared Sub Key(ByVal form As Form, ByVal code As Keys)
