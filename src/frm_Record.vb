@@ -118,11 +118,12 @@ Public Class frm_Record
         Select Case SavequalityM
 
             Case 0
-                ' The header gives rows, then columns, then the two depth extremes.
+                ' The header gives rows, then columns, then the two depth extremes. Rows 0 to 479
+                ' are written, 480 as the header says.
                 PrintLine(datei, "480", "640")
                 PrintLine(datei, MaxTiefe * 1, MinTiefe * 1)
 
-                i = 1
+                i = 0
                 Do
                     pbStatus.Value = i
                     x = 0
