@@ -708,9 +708,10 @@ Public Class frm_Record
         pbStatus.Maximum = 480
         pbStatus.Visible = True
 
-        ' CompareSave writes Measure3D.dat, the same file btnSave uses, and drives pbStatus with
-        ' 480 as the maximum.
-        Erfolg = Renrotor.bas_Function.CompareSave(depthsCopy, MinDistance, MaxDistance, SavePath, pbStatus)
+        ' CompareSave writes Measure3D.dat, the same file btnSave uses, and drives pbStatus. It
+        ' stores the bounds divided by 10, so they are passed times 10, as frm_Monitor does, and
+        ' load back as the slider values.
+        Erfolg = Renrotor.bas_Function.CompareSave(depthsCopy, MinDistance * 10, MaxDistance * 10, SavePath, pbStatus)
         FileCopy(SavePath, PathWOE & ".r3d")
 
         ' The bar is reused as two steps, one for each photo: PathWOE1.jpg is the colour image and
