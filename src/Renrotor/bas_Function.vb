@@ -651,8 +651,9 @@ Namespace Renrotor
         End Sub
 
         ''' <summary>
-        ''' Returns one more than the highest N among files named 1_N_0_P.JPG in Pfad, or 1 when
-        ''' there are none: "1_42_0_P.JPG" gives 43. A non-numeric N counts as 0.
+        ''' Returns one more than the highest N among files named 1_N_0_P.jpg in Pfad, or 1 when
+        ''' there are none: "1_42_0_P.jpg" gives 43. A non-numeric N counts as 0. The pattern is
+        ''' written in the case frm_Record saves the photos in, as Dir matches case under Mono.
         ''' </summary>
         Public Function Finde_Naechste_Nummer(ByVal Pfad As String) As Integer
 
@@ -662,7 +663,7 @@ Namespace Renrotor
 
             If Not Right(Pfad, 1) = "\" Then Pfad = Pfad & "\"
 
-            GefundeneDatei = Dir(Pfad & "1_*_0_P.JPG")
+            GefundeneDatei = Dir(Pfad & "1_*_0_P.jpg")
             If Not GefundeneDatei = "" Then
 
                 Do
