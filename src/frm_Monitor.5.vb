@@ -243,12 +243,13 @@ Partial Public Class frm_Monitor
             Exit Sub
         End If
 
-        ' A root such as "C:\" already ends in a backslash, so adding another would give
-        ' "C:\\name".
-        If fdb.SelectedPath.ToString.Substring(Len(fdb.SelectedPath.ToString) - 1) = "\" Then
+        ' A root such as "C:\" already ends in the separator, so adding another would give
+        ' "C:\\name". The separator is the system's, because Image.Save below gets the path as
+        ' it stands (under Mono a "\" would become part of the file name).
+        If fdb.SelectedPath.ToString.Substring(Len(fdb.SelectedPath.ToString) - 1) = Path.DirectorySeparatorChar Then
             RecordsetName = fdb.SelectedPath & RecordsetName
         Else
-            RecordsetName = fdb.SelectedPath & "\" & RecordsetName
+            RecordsetName = fdb.SelectedPath & Path.DirectorySeparatorChar & RecordsetName
         End If
 
         Dim D3RecordsetExisting As Boolean
