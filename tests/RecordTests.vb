@@ -11,6 +11,7 @@ Public Class RecordTests
                        Camera(Body, Color.Orange)
                        Dim m = StartMonitor(NewFolder())
                        StartScan(m)
+                       Settle(m)
                        Dim record As frm_Record = Nothing
                        Using New Answers(Sub(d)
                                              record = DirectCast(d, frm_Record)
@@ -181,6 +182,7 @@ Public Class RecordTests
         Camera(Body, Color.Orange)
         Dim m = StartMonitor(client)
         StartScan(m)
+        Settle(m)
         Dim failure As Exception = Nothing
         Dim first As Action(Of Form) = Sub(d) d.BeginInvoke(Sub()
                                                                  Try
@@ -196,6 +198,17 @@ Public Class RecordTests
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
         Return m
     End Function
+
+    ''' <summary>
+    ''' Waits for four more processed frames: Smooth_Array averages each frame with the three before
+    ''' it (SmoothCount 4) in Static buffers that earlier tests in this process have filled.
+    ''' </summary>
+    Private Shared Sub Settle(ByVal m As frm_Monitor)
+        For frame = 1 To 4
+            Dim before = m.depths
+            Assert.True(WaitFor(Function() m.depths IsNot before), "no frame arrived")
+        Next
+    End Sub
 
     Private Shared Function Tokens(ByVal file As String) As String()
         Return IO.File.ReadAllText(file).Split({" "c, vbTab(0), vbCr(0), vbLf(0)}, StringSplitOptions.RemoveEmptyEntries)
