@@ -2,8 +2,11 @@ Imports System.Reflection
 
 Public Class RecordTests
 
-    ''' <summary>Camera frame: nothing in the top 100 rows, 700 mm left and 900 mm right (mirrored on screen).</summary>
-    Private Shared ReadOnly Body As Func(Of Integer, Integer, Integer) = Function(x, y) If(y < 100, 0, If(x < 320, 700, 900))
+    ''' <summary>
+    ''' Camera frame: no reading in the top 50 rows, 1200 mm (beyond the 600..1000 range) in the next
+    ''' 50, then 700 mm left and 1000 mm right, which the mirror turns into 1000 left and 700 right.
+    ''' </summary>
+    Private Shared ReadOnly Body As Func(Of Integer, Integer, Integer) = Function(x, y) If(y < 50, 0, If(y < 100, 1200, If(x < 320, 700, 1000)))
 
     <Fact>
     Public Sub DotKey_ShowsTheSnapshotInAModalRecordForm()
@@ -49,7 +52,7 @@ Public Class RecordTests
                                         End Sub,
                                         Press("Yes"), Press("Yes"))
                        Dim grid = Tokens(client & "1_7_P.dat")
-                       Assert.Equal({"240", "320", "700", "900"}, grid.Take(4))
+                       Assert.Equal({"240", "320", "700", "1000"}, grid.Take(4))
                        Assert.Equal(240 * 320 + 4, grid.Length)
                        Using photo = New Bitmap(client & "1_7_0_P.jpg")
                            Assert.InRange(photo.GetPixel(320, 240).G, 140, 190)
@@ -71,17 +74,18 @@ Public Class RecordTests
         OnUiThread(Sub()
                        Dim plyFolder = NewFolder()
                        WriteIni("[PLYSettings]", "PLYViewerEXE=" & Recorder(plyFolder), "PLYViewerPath=" & plyFolder)
-                       Dim plain As String = Nothing, coloured As String = Nothing
+                       Dim plain As String = Nothing, coloured As String = Nothing, shown As Color
                        Snapshot(NewFolder(), Sub(r)
+                                                 shown = New Bitmap(r.imgAnzeige.Image).GetPixel(0, 100)
                                                  r.btnExportPLY.PerformClick()
                                                  plain = File.ReadAllText(plyFolder & "PLYViewer.ply")
                                                  r.btnExportNOMODIFY.PerformClick()
                                                  coloured = File.ReadAllText(plyFolder & "PLYViewer.ply")
                                              End Sub)
-                       ' The first point is x 0, y 100 at 900 mm: (0 - 240) * 890 * 0.0021, flipped, and (320 - 100) * 890 * 0.0021.
+                       ' The first point is x 0, y 100 at 1000 mm: (0 - 240) * 990 * 0.0021, flipped, and (320 - 100) * 990 * 0.0021.
                        Assert.Contains("element vertex 243200" & vbCrLf, plain)
-                       Assert.Contains("end_header" & vbCrLf & "449" & vbTab & "411" & vbTab & "900" & vbCrLf, plain)
-                       Assert.Contains("property uchar blue" & vbCrLf & "end_header" & vbCrLf & "449" & vbTab & "411" & vbTab & "900" & vbTab, coloured)
+                       Assert.Contains("end_header" & vbCrLf & "499" & vbTab & "457" & vbTab & "1000" & vbCrLf, plain)
+                       Assert.Contains("property uchar blue" & vbCrLf & "end_header" & vbCrLf & String.Join(vbTab, 499, 457, 1000, shown.R, shown.G, shown.B) & vbCrLf, coloured)
                        Dim ply = plyFolder & "PLYViewer.ply"
                        Assert.Equal({ply, ply}, Arguments(plyFolder))
                    End Sub)
@@ -120,7 +124,7 @@ Public Class RecordTests
                                                  Raise(r.imgAnzeige, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 400, 200, 0))
                                                  Assert.Equal("70.0 cm", Find(Of Label)(r, "lblDepth").Text)
                                                  Raise(r.imgAnzeige, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 100, 200, 0))
-                                                 Assert.Equal("90.0 cm", Find(Of Label)(r, "lblDepth").Text)
+                                                 Assert.Equal("100.0 cm", Find(Of Label)(r, "lblDepth").Text)
                                              End Sub)
                    End Sub)
     End Sub
@@ -135,9 +139,9 @@ Public Class RecordTests
                        Snapshot(NewFolder(), Sub(r) r.btnSave.PerformClick())
                        Dim grid = Tokens(Path.Combine(Folder, "Measure3D.dat"))
                        ' Rows, columns, the nearest and the farthest kept depth, then farthest minus depth per cell.
-                       Assert.Equal({rows.ToString(), cols.ToString(), "700", "900"}, grid.Take(4))
+                       Assert.Equal({rows.ToString(), cols.ToString(), "700", "1000"}, grid.Take(4))
                        Assert.Equal(rows * cols, grid.Length - 4)
-                       Dim expected = Enumerable.Range(0, rows * cols).Select(Function(k) If(firstRow + (k \ cols) * stepSize < 100 OrElse (k Mod cols) * stepSize < 320, "0", "200"))
+                       Dim expected = Enumerable.Range(0, rows * cols).Select(Function(k) If(firstRow + (k \ cols) * stepSize < 100 OrElse (k Mod cols) * stepSize < 320, "0", "300"))
                        Assert.Equal(expected, grid.Skip(4))
                    End Sub)
     End Sub

@@ -46,12 +46,18 @@ Public Class SaveLoadTests
                        Dim m = StartMonitor(client)
                        StartScan(m)
                        saved = m.depths
+                       Dim failure As Exception = Nothing
                        Using New Answers(Sub(d) d.BeginInvoke(Sub()
-                                                                  DirectCast(d, frm_Record).btnSaveR3D.PerformClick()
+                                                                  Try
+                                                                      DirectCast(d, frm_Record).btnSaveR3D.PerformClick()
+                                                                  Catch ex As Exception
+                                                                      failure = ex
+                                                                  End Try
                                                                   d.Close()
                                                               End Sub))
                            m.btnRecord.PerformClick()
                        End Using
+                       Assert.Null(failure)
                    End Sub)
         OnUiThread(Sub()
                        Dim m = StartMonitor(client, "bodyscanload")
