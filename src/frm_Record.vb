@@ -118,11 +118,12 @@ Public Class frm_Record
         Select Case SavequalityM
 
             Case 0
-                ' The header gives rows, then columns, then the two depth extremes.
+                ' The header gives rows, then columns, then the two depth extremes. Rows 0 to 479
+                ' are written, 480 as the header says.
                 PrintLine(datei, "480", "640")
                 PrintLine(datei, MaxTiefe * 1, MinTiefe * 1)
 
-                i = 1
+                i = 0
                 Do
                     pbStatus.Value = i
                     x = 0
@@ -707,9 +708,10 @@ Public Class frm_Record
         pbStatus.Maximum = 480
         pbStatus.Visible = True
 
-        ' CompareSave writes Measure3D.dat, the same file btnSave uses, and drives pbStatus with
-        ' 480 as the maximum.
-        Erfolg = Renrotor.bas_Function.CompareSave(depthsCopy, MinDistance, MaxDistance, SavePath, pbStatus)
+        ' CompareSave writes Measure3D.dat, the same file btnSave uses, and drives pbStatus. It
+        ' stores the bounds divided by 10, so they are passed times 10, as frm_Monitor does, and
+        ' load back as the slider values.
+        Erfolg = Renrotor.bas_Function.CompareSave(depthsCopy, MinDistance * 10, MaxDistance * 10, SavePath, pbStatus)
         FileCopy(SavePath, PathWOE & ".r3d")
 
         ' The bar is reused as two steps, one for each photo: PathWOE1.jpg is the colour image and
