@@ -219,9 +219,4 @@ Public Class FullScreenTests
                    End Sub)
     End Sub
 
-    ''' <summary>Raises a control's protected On... method, for events that only a user's mouse raises.</summary>
-    Private Shared Sub Raise(ByVal target As Control, ByVal method As String, ByVal e As EventArgs)
-        target.GetType().GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
-    End Sub
-
 End Class

@@ -364,11 +364,6 @@ Public Class MonitorViewTests
         Return New MouseEventArgs(MouseButtons.None, 0, x, y, 0)
     End Function
 
-    ''' <summary>Raises a control's protected On... method, for mouse events that have no other way in.</summary>
-    Private Shared Sub Raise(ByVal target As Control, ByVal onEvent As String, ByVal e As EventArgs)
-        GetType(Control).GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {e})
-    End Sub
-
     Private Shared Sub ClickAt(ByVal m As frm_Monitor, ByVal x As Integer, ByVal y As Integer)
         m.imgDisplay_MouseMove(m.imgDisplay, Mouse(x, y))
         Raise(m.imgDisplay, "OnClick", EventArgs.Empty)

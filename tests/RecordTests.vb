@@ -14,7 +14,6 @@ Public Class RecordTests
                        Camera(Body, Color.Orange)
                        Dim m = StartMonitor(NewFolder())
                        StartScan(m)
-                       Settle(m)
                        Dim record As frm_Record = Nothing
                        Using New Answers(Sub(d)
                                              record = DirectCast(d, frm_Record)
@@ -179,40 +178,21 @@ Public Class RecordTests
 
     ''' <summary>
     ''' Shows frm_Record for the Body frame as btnRecord does; act runs in it, then it is closed; the
-    ''' further answers go to the dialogs that act opens. act is posted to the message loop, because
-    ''' Mono fires no timer tick while one runs, so Answers could not answer those dialogs otherwise.
+    ''' further answers go to the dialogs that act opens.
     ''' </summary>
     Private Shared Function Snapshot(ByVal client As String, ByVal act As Action(Of frm_Record), ByVal ParamArray more() As Action(Of Form)) As frm_Monitor
         Camera(Body, Color.Orange)
         Dim m = StartMonitor(client)
         StartScan(m)
-        Settle(m)
-        Dim failure As Exception = Nothing
-        Dim first As Action(Of Form) = Sub(d) d.BeginInvoke(Sub()
-                                                                 Try
-                                                                     act(DirectCast(d, frm_Record))
-                                                                 Catch ex As Exception
-                                                                     failure = ex
-                                                                 End Try
-                                                                 d.Close()
-                                                             End Sub)
+        Dim first As Action(Of Form) = Sub(d)
+                                           act(DirectCast(d, frm_Record))
+                                           d.Close()
+                                       End Sub
         Using New Answers({first}.Concat(more).ToArray())
             m.btnRecord.PerformClick()
         End Using
-        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
         Return m
     End Function
-
-    ''' <summary>
-    ''' Waits for four more processed frames: Smooth_Array averages each frame with the three before
-    ''' it (SmoothCount 4) in Static buffers that earlier tests in this process have filled.
-    ''' </summary>
-    Private Shared Sub Settle(ByVal m As frm_Monitor)
-        For frame = 1 To 4
-            Dim before = m.depths
-            Assert.True(WaitFor(Function() m.depths IsNot before), "no frame arrived")
-        Next
-    End Sub
 
     Private Shared Function Tokens(ByVal file As String) As String()
         Return IO.File.ReadAllText(file).Split({" "c, vbTab(0), vbCr(0), vbLf(0)}, StringSplitOptions.RemoveEmptyEntries)
@@ -230,10 +210,5 @@ Public Class RecordTests
     Private Shared Function Arguments(ByVal folder As String) As String()
         Return File.ReadAllLines(folder & "args.txt").Select(Function(a) a.Replace("/\", "/")).ToArray()
     End Function
-
-    ''' <summary>Raises a protected On... event method of a control, as the user's key or mouse would.</summary>
-    Private Shared Sub Raise(ByVal target As Control, ByVal method As String, ByVal args As EventArgs)
-        target.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {args.GetType()}, Nothing).Invoke(target, {args})
-    End Sub
 
 End Class

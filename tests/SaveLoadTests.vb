@@ -24,7 +24,7 @@ Public Class SaveLoadTests
                        low.Value = 700
                        high.Value = 800
                        Dim photo = m.LivePicture
-                       Using New Answers(OpenFile(export & "scan.r3d"))
+                       Using New Answers(Press("Open", typed:=export & "scan.r3d"))
                            m.btnLoad.PerformClick()
                        End Using
                        Assert.Equal(saved, m.depths.Take(saved.Length))
@@ -101,16 +101,5 @@ Public Class SaveLoadTests
                        Assert.Equal(13, bas_Function.Finde_Naechste_Nummer(client.TrimEnd(Path.DirectorySeparatorChar)))
                    End Sub)
     End Sub
-
-    ''' <summary>
-    ''' Answers an OpenFileDialog with the file: Press's first box there is "Files of type" when the
-    ''' dialog has a Filter, so the name goes into the editable file-name box.
-    ''' </summary>
-    Private Shared Function OpenFile(ByVal file As String) As Action(Of Form)
-        Return Sub(dialog)
-                   AllControls(dialog).OfType(Of ComboBox).Single(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                   Press("Open")(dialog)
-               End Sub
-    End Function
 
 End Class

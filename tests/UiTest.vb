@@ -177,12 +177,21 @@ Public Module UiTest
         Return frames
     End Function
 
-    ''' <summary>Presses Start and waits until frames have been processed.</summary>
+    ''' <summary>
+    ''' Presses Start and waits for five processed frames: Smooth_Array averages each frame with the
+    ''' three before it (SmoothCount 4) in Static buffers that earlier tests in this process filled.
+    ''' </summary>
     Public Sub StartScan(ByVal m As frm_Monitor)
-        Dim before = m.depths
         m.btnStart.PerformClick()
-        Assert.True(WaitFor(Function() m.depths IsNot before), "no frame arrived")
-        Pump(300)
+        For frame = 1 To 5
+            Dim before = m.depths
+            Assert.True(WaitFor(Function() m.depths IsNot before), "no frame arrived")
+        Next
+    End Sub
+
+    ''' <summary>Raises a control's protected On... method, for what only a user's mouse or key raises.</summary>
+    Public Sub Raise(ByVal target As Control, ByVal method As String, ByVal e As EventArgs)
+        target.GetType().GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
     End Sub
 
     Public Sub WriteIni(ByVal ParamArray lines() As String)

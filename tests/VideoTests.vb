@@ -13,14 +13,14 @@ Public Class VideoTests
                        m.btnVideo.PerformClick()
                        Assert.True(m.grpVideo.Visible)
 
-                       Key(m, Keys.PageDown)
+                       Raise(m, "OnKeyDown", New KeyEventArgs(Keys.PageDown))
                        Assert.True(m.lbl_Recording.Visible)
                        Assert.True(WaitFor(Function() m.btnVideoStart.Enabled), "the recording did not stop when full")
                        Assert.Equal("1 / 30", frame.Text)
                        Assert.Equal({700S, 750S, 1100S, 700S, 1100S}, {1, 2, 3, 4, 30}.Select(Function(i) m.VideoDepths(i)(P)))
                        Assert.Equal(700S, m.depths(P))
 
-                       Key(m, Keys.OemPeriod)
+                       Raise(m, "OnKeyDown", New KeyEventArgs(Keys.OemPeriod))
                        Assert.Equal(725S, m.depths(P))
                        m.btnMax.PerformClick()
                        Assert.Equal(750S, m.depths(P))
@@ -42,9 +42,9 @@ Public Class VideoTests
                        m.btnMin.PerformClick()
                        Assert.Equal(750S, m.depths(P))
 
-                       Key(m, Keys.PageDown)
+                       Raise(m, "OnKeyDown", New KeyEventArgs(Keys.PageDown))
                        Assert.True(WaitFor(Function() m.pbStatus.Value >= 3))
-                       Key(m, Keys.PageUp)
+                       Raise(m, "OnKeyDown", New KeyEventArgs(Keys.PageUp))
                        Assert.True(m.btnVideoStart.Enabled)
                        Assert.False(m.lbl_Recording.Visible)
                        Assert.InRange(m.pbStatus.Value, 3, 29)
@@ -108,9 +108,5 @@ Public Class VideoTests
         WriteColorFrame(frames, "frame3", Color.FromArgb(240, 0, 0))
         Return frames
     End Function
-
-    Private Shared Sub Key(ByVal form As Form, ByVal code As Keys)
-        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(form, {New KeyEventArgs(code)})
-    End Sub
 
 End Class
