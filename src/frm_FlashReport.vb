@@ -3,7 +3,7 @@ Imports BodyScanK.INI.bas_INI_Function
 
 ''' <summary>
 ''' The BMI report: weight, height and BMI that frm_Vollbild took from the client program's
-''' clipboard text, beside the current scan picture. It closes itself after
+''' clipboard text, beside the picture of the full-screen window that opened it. It closes itself after
 ''' Settings/BMIReportDisplay seconds when that is above 0.
 ''' </summary>
 Public Class frm_FlashReport
@@ -12,7 +12,7 @@ Public Class frm_FlashReport
         lblWeight.Text = "Weight: " & diet_kg & " kg"
         lblHeight.Text = "Height: " & diet_height & " m"
         lblBMI.Text = "BMI: " & diet_bmi
-        imgScan.Image = frm_Monitor.imgDisplay.Image
+        imgScan.Image = DirectCast(Owner, frm_Vollbild).imgDisplay.Image
 
         Dim DisplaySeconds As Integer = INI_Read_Integer("Settings", "BMIReportDisplay", -1)
         If DisplaySeconds > 0 Then

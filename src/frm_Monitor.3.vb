@@ -298,7 +298,7 @@ Partial Public Class frm_Monitor
             test = depths(index)
 
             If test >= TopicalDistanceMin And test <= TopicalDistanceMax Then
-                RealWorldXYZ(test, DepthPoint.Y, DepthPoint.X)
+                RealWorldXYZ(test, 240 - DepthPoint.Y, DepthPoint.X - 320)
                 lblDepth.Text = "X: " & GetXYZ.x.ToString() & " - Y: " & GetXYZ.y.ToString() & " - z: " & GetXYZ.z.ToString()
             Else
                 lblDepth.Text = ""

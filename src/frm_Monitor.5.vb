@@ -127,10 +127,11 @@ Partial Public Class frm_Monitor
     Private Sub btnVollbild_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnVollbild.Click
         If grpVideo.Visible = True Then
             frmVollBild.grpVideo.Visible = True
+            frmVollBild.sbVideo.Minimum = sbVideo.Minimum
             frmVollBild.sbVideo.Maximum = sbVideo.Maximum
-            ' The full-screen slider runs the other way. With a maximum of 100 and a value of 30,
-            ' it shows 70.
-            frmVollBild.sbVideo.Value = sbVideo.Maximum - sbVideo.Value
+            ' The full-screen slider runs the other way. With a range of 1 to 100 and a value of
+            ' 30, it shows 71.
+            frmVollBild.sbVideo.Value = sbVideo.Maximum + sbVideo.Minimum - sbVideo.Value
         Else
             frmVollBild.grpVideo.Visible = False
         End If
@@ -146,6 +147,8 @@ Partial Public Class frm_Monitor
 
 
         Dim RecordsetName As String
+        ' Pausing first, as btnSave_Click does, keeps new frames from replacing the loaded scan.
+        btnPause_Click(sender, e)
 
         If load_measurement = True Then
             ' A recorded measurement is found by the path label, "1_", the record number and "_P".

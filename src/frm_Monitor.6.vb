@@ -341,6 +341,7 @@ Partial Public Class frm_Monitor
         FileClose(fs)
         VideoTopicalFrame = i
         lblFrame.Text = "1 / " & VideoTopicalFrame
+        sbVideo.Minimum = 1
         sbVideo.Maximum = VideoTopicalFrame
         sbVideo.Value = 1
         btnVideoSave.Enabled = True

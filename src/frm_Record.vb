@@ -386,7 +386,7 @@ Public Class frm_Record
         ' btnSavePLY and btnMeshlabServer rebuild the same path, so all three must agree. Each
         ' export overwrites the file.
         If System.IO.Directory.Exists(PLYFile) = False Then PLYFile = System.Windows.Forms.Application.StartupPath
-        PLYFile &= "\PLYViewer.ply"
+        PLYFile &= System.IO.Path.DirectorySeparatorChar & "PLYViewer.ply"
 
         file = FreeFile()
         FileOpen(file, PLYFile, OpenMode.Output)
@@ -547,7 +547,7 @@ Public Class frm_Record
 
         PLYFile = INI.bas_INI_Function.INI_Read_String("PLYSettings", "PLYViewerPath", "")
         If System.IO.Directory.Exists(PLYFile) = False Then PLYFile = System.Windows.Forms.Application.StartupPath
-        PLYFile &= "\PLYViewer.ply"
+        PLYFile &= System.IO.Path.DirectorySeparatorChar & "PLYViewer.ply"
 
         file = FreeFile()
         FileOpen(file, PLYFile, OpenMode.Output)
@@ -675,7 +675,7 @@ Public Class frm_Record
 
         PLYSource = INI.bas_INI_Function.INI_Read_String("PLYSettings", "PLYViewerPath", "")
         If System.IO.Directory.Exists(PLYSource) = False Then PLYSource = System.Windows.Forms.Application.StartupPath
-        PLYSource &= "\PLYViewer.ply"
+        PLYSource &= System.IO.Path.DirectorySeparatorChar & "PLYViewer.ply"
 
         PLYDest = Trim(frm_Monitor.lblPath.Text) & "1_" & Trim(frm_Monitor.lblRecordsetNumber.Text) & "_P.ply"
 
@@ -756,7 +756,7 @@ Public Class frm_Record
 
         PLYSource = INI.bas_INI_Function.INI_Read_String("PLYSettings", "PLYViewerPath", "")
         If System.IO.Directory.Exists(PLYSource) = False Then PLYSource = System.Windows.Forms.Application.StartupPath
-        PLYSource &= "\PLYViewer.ply"
+        PLYSource &= System.IO.Path.DirectorySeparatorChar & "PLYViewer.ply"
 
         ' A missing input only warns; the converter is still started.
         If System.IO.File.Exists(PLYSource) = False Then MsgBox(PLYSource & " not found", MsgBoxStyle.Exclamation, "Renrotor")

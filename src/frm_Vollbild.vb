@@ -578,7 +578,7 @@ Public Class frm_Vollbild
         btnReport.Text = "Report"
         btnReport.Tag = -1
         ' Modal dialog. The Flash movie is reloaded afterwards.
-        frm_FlashReport.ShowDialog()
+        frm_FlashReport.ShowDialog(Me)
         Flash_Laden()
     End Sub
 
@@ -607,7 +607,7 @@ Public Class frm_Vollbild
     Private Sub sbVideo_Scroll(sender As System.Object, e As System.EventArgs) Handles sbVideo.Scroll
         ' The vertical track bar is mirrored: its top is sent to frm_Monitor as the bottom of the
         ' range. In mode 0 the picture is refreshed right away.
-        frm_Monitor.sbVideo.Value = sbVideo.Maximum - sbVideo.Value
+        frm_Monitor.sbVideo.Value = sbVideo.Maximum + sbVideo.Minimum - sbVideo.Value
         If frm_Monitor.mode = 0 Then
             btnImageType1_Click(sender, e)
         End If

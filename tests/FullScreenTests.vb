@@ -55,10 +55,17 @@ Public Class FullScreenTests
                                                  Assert.Equal(expected > 0, v.imgProfile.Visible)
                                              Next
 
-                                             ' Video: the full-screen slider runs the other way.
+                                             ' Video: the full-screen slider runs the other way, end to end over frames 1..N.
                                              Assert.True(v.grpVideo.Visible)
-                                             v.sbVideo.Value = v.sbVideo.Maximum - 2
-                                             Raise(v.sbVideo, "OnScroll", EventArgs.Empty)
+                                             Dim scroll = Sub(value As Integer)
+                                                              v.sbVideo.Value = value
+                                                              Raise(v.sbVideo, "OnScroll", EventArgs.Empty)
+                                                          End Sub
+                                             scroll(v.sbVideo.Maximum)
+                                             Assert.Equal(1, m.sbVideo.Value)
+                                             scroll(v.sbVideo.Minimum)
+                                             Assert.Equal(m.sbVideo.Maximum, m.sbVideo.Value)
+                                             scroll(v.sbVideo.Maximum - 1)
                                              Assert.Equal(2, m.sbVideo.Value)
                                              Assert.Same(m.VideoDepths(2), m.depths)
                                              v.btnAverage.PerformClick()
@@ -127,6 +134,9 @@ Public Class FullScreenTests
                        Dim opened As DateTime
                        Using New Answers(Sub(d)
                                              Dim v = DirectCast(d, frm_Vollbild)
+                                             m.depths = New Short(640 * 480 - 1) {}
+                                             v.btnImageType2.PerformClick()             ' drawn into the full screen's picture alone
+                                             Assert.NotSame(m.imgDisplay.Image, v.imgDisplay.Image)
                                              Using New Answers(Sub(r)
                                                                    report = DirectCast(r, frm_FlashReport)
                                                                    opened = DateTime.Now
@@ -136,7 +146,7 @@ Public Class FullScreenTests
                                                                                               r.Close()
                                                                                           End Sub
                                                                    shown = String.Join(" / ", report.lblWeight.Text, report.lblHeight.Text, report.lblBMI.Text)
-                                                                   Assert.Same(m.imgDisplay.Image, report.imgScan.Image)
+                                                                   Assert.Same(v.imgDisplay.Image, report.imgScan.Image)
                                                                End Sub)
                                                  Clipboard.SetText("72.5 kg | 1.80 m | BMI 22.4")
                                                  Assert.True(WaitFor(Function() v.lblClipboard.Text = "72.5~1.80~22.4", 5))

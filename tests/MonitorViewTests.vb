@@ -209,10 +209,12 @@ Public Class MonitorViewTests
         OnUiThread(Sub()
                        Dim m = StartMonitor(NewFolder())
                        Dim readout = Find(Of Label)(m, "lblDepth")
-                       m.depths = Depths(Function(x, y) If(y < 240, 1000, 2008))
+                       m.depths = Depths(Function(x, y) If(y <= 240, 1000, 2008))
+                       m.imgDisplay_MouseMove(m.imgDisplay, Mouse(320, 240))
+                       Assert.Equal("X: 0 - Y: 0 - z: 1000", readout.Text)   ' the picture's centre
                        m.imgDisplay_MouseMove(m.imgDisplay, Mouse(480, 120))
-                       ' 1000 * tan(28.5°) * 480 / 320 and 1000 * tan(24°) * 120 / 240
-                       Assert.Equal("X: 814 - Y: 223 - z: 1000", readout.Text)
+                       ' 160 px right and 120 px up: 1000 * tan(28.5°) * 160 / 320 and 1000 * tan(24°) * 120 / 240
+                       Assert.Equal("X: 271 - Y: 223 - z: 1000", readout.Text)
                        m.imgDisplay_MouseMove(m.imgDisplay, Mouse(480, 360))
                        Assert.Equal("", readout.Text)
                    End Sub)
@@ -266,10 +268,11 @@ Public Class MonitorViewTests
                        Dim left = m.picLeftUp.Left
                        Raise(m.picLeftUp, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 50, 50, 0))
                        Assert.Equal(left, m.picLeftUp.Left)           ' moves only with the left button
-                       Drag(m.picLeftUp, 100, 100)
-                       Drag(m.picRightUp, 500, 100)
-                       Drag(m.picLeftDown, 100, 401)
-                       Drag(m.picRightDown, 500, 401)
+                       ' Each marker a few pixels from the quadrants' corner.
+                       Drag(m.picLeftUp, 316, 236)
+                       Drag(m.picRightUp, 324, 236)
+                       Drag(m.picLeftDown, 316, 244)
+                       Drag(m.picRightDown, 324, 244)
                        Assert.NotEqual(left, m.picLeftUp.Left)
                        Pump(400)
                        Assert.Equal({"650", "750", "700", "901"}, {m.lblLeftUp.Text, m.lblRightUp.Text, m.lblLeftDown.Text, m.lblRightDown.Text})
@@ -370,14 +373,14 @@ Public Class MonitorViewTests
     End Sub
 
     ''' <summary>
-    ''' Drags a marker with the left button so that it reads the depth at (x, y): the program centres
-    ''' the marker on the mouse and reads at the mouse offset plus the marker's new position.
+    ''' Drags a marker with the left button until its centre sits over the picture's pixel (x, y): the
+    ''' program centres the marker on the mouse, which then rests on the marker's centre.
     ''' </summary>
     Private Shared Sub Drag(ByVal marker As PictureBox, ByVal x As Integer, ByVal y As Integer)
-        Dim dx = (x - marker.Left + marker.Width \ 2) \ 2
-        Dim dy = (y - marker.Top + marker.Height \ 2) \ 2
-        Raise(marker, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, dx, dy, 0))
-        Assert.Equal(New Point(x, y), New Point(dx + marker.Left, dy + marker.Top))
+        Dim picture = marker.Parent.Controls("imgDisplay")
+        Raise(marker, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, x + picture.Left - marker.Left, y + picture.Top - marker.Top, 0))
+        Raise(marker, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, marker.Width \ 2, marker.Height \ 2, 0))
+        Assert.Equal(New Point(x + picture.Left, y + picture.Top), New Point(marker.Left + marker.Width \ 2, marker.Top + marker.Height \ 2))
     End Sub
 
 End Class

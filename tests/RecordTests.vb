@@ -72,7 +72,7 @@ Public Class RecordTests
     Public Sub ExportPly_WritesBothPlyFilesAndOpensEachInTheViewer()
         OnUiThread(Sub()
                        Dim plyFolder = NewFolder()
-                       WriteIni("[PLYSettings]", "PLYViewerEXE=" & Recorder(plyFolder), "PLYViewerPath=" & plyFolder)
+                       WriteIni("[PLYSettings]", "PLYViewerEXE=" & Recorder(plyFolder), "PLYViewerPath=" & plyFolder.TrimEnd(Path.DirectorySeparatorChar))
                        Dim plain As String = Nothing, coloured As String = Nothing, shown As Color
                        Snapshot(NewFolder(), Sub(r)
                                                  shown = New Bitmap(r.imgAnzeige.Image).GetPixel(0, 100)
@@ -95,7 +95,7 @@ Public Class RecordTests
         OnUiThread(Sub()
                        Dim plyFolder = NewFolder()
                        Dim script = Recorder(plyFolder)
-                       WriteIni("[PLYSettings]", "PLYViewerEXE=" & script, "PLYViewerPath=" & plyFolder, "PLYServerEXE=" & script,
+                       WriteIni("[PLYSettings]", "PLYViewerEXE=" & script, "PLYViewerPath=" & plyFolder.TrimEnd(Path.DirectorySeparatorChar), "PLYServerEXE=" & script,
                                 "PLYServerScript=clean.mlx", "PLYServerExport=out.stl", "PLYServerExportParameter=vn")
                        Snapshot(NewFolder(), Sub(r)
                                                  r.btnExportPLY.PerformClick()
@@ -206,9 +206,9 @@ Public Class RecordTests
         Return script
     End Function
 
-    ''' <summary>The recorder's arguments, one a line. Mono drops the program's "\" before PLYViewer.ply where it is unquoted and keeps it within quotes, so "/\" counts as "/".</summary>
+    ''' <summary>The recorder's arguments, one a line.</summary>
     Private Shared Function Arguments(ByVal folder As String) As String()
-        Return File.ReadAllLines(folder & "args.txt").Select(Function(a) a.Replace("/\", "/")).ToArray()
+        Return File.ReadAllLines(folder & "args.txt")
     End Function
 
 End Class

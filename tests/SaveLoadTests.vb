@@ -7,7 +7,7 @@ Public Class SaveLoadTests
         OnUiThread(Sub()
                        Dim export = NewFolder()
                        WriteIni("[Settings]", "ExportPath=" & export)
-                       Camera(Function(x, y) 600 + x + y, Color.Orange)
+                       Dim frames = Camera(Function(x, y) 600 + x + y, Color.Orange)
                        Dim m = StartMonitor(NewFolder())
                        StartScan(m)
                        Dim low = Find(Of TrackBar)(m, "trkMinDistance"), high = Find(Of TrackBar)(m, "trkMaxDistance")
@@ -23,10 +23,15 @@ Public Class SaveLoadTests
 
                        low.Value = 700
                        high.Value = 800
+                       ' Loaded while the live picture of something else runs.
+                       WriteDepthFrame(frames, "frame", Function(x, y) 900)
+                       WriteColorFrame(frames, "frame", Color.Blue)
+                       StartScan(m)
                        Dim photo = m.LivePicture
                        Using New Answers(Press("Open", typed:=export & "scan.r3d"))
                            m.btnLoad.PerformClick()
                        End Using
+                       Pump(300)
                        Assert.Equal(saved, m.depths.Take(saved.Length))
                        Assert.Equal(650, low.Value)
                        Assert.Equal(950, high.Value)

@@ -54,9 +54,10 @@ Public Class VideoTests
 
     <Fact>
     Public Sub Video_SaveAndLoad_GiveTheFramesBackInOrder()
+        Dim target = NewFolder()
+        Dim recorded As List(Of Short()) = Nothing
         OnUiThread(Sub()
                        ThreeFrames()
-                       Dim target = NewFolder()
                        WriteIni("[Video]", "RecordTime=1", "[Settings]", "ExportPath=" & target)
                        Dim m = StartMonitor(NewFolder())
                        m.btnVideo.PerformClick()
@@ -64,17 +65,20 @@ Public Class VideoTests
                        Assert.True(WaitFor(Function() m.btnVideoStart.Enabled))
                        m.sbVideo.Value = 4
                        m.cutHigh.PerformClick()
-                       Dim recorded = Enumerable.Range(1, 4).Select(Function(i) m.VideoDepths(i).ToArray()).ToList()
+                       recorded = Enumerable.Range(1, 4).Select(Function(i) m.VideoDepths(i).ToArray()).ToList()
                        Using New Answers(Press("OK"), Press("OK", typed:="clip"))
                            m.btnVideoSave.PerformClick()
                        End Using
                        Assert.Equal({"clip.r3v", "clip0001.jpg", "clip0002.jpg", "clip0003.jpg", "clip0004.jpg"}, Directory.GetFiles(target).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
-
-                       m.sbVideo.Value = 2
-                       m.cutLow.PerformClick()
+                   End Sub)
+        OnUiThread(Sub()
+                       ' A new start in which nothing was recorded.
+                       Dim m = StartMonitor(NewFolder())
+                       m.btnVideo.PerformClick()
                        Using New Answers(Press("Open", typed:=target & "clip.r3v"))
                            m.btnVideoLoad.PerformClick()
                        End Using
+                       m.sbVideo.Value = m.sbVideo.Minimum                 ' the slider's first stop
                        Assert.Equal("1 / 4", Find(Of Label)(m, "lblFrame").Text)
                        For i = 1 To 4
                            Assert.Equal(recorded(i - 1), m.VideoDepths(i))
