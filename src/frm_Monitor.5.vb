@@ -193,7 +193,8 @@ Partial Public Class frm_Monitor
 
             ' Photo 1 is the raw colour picture and photo 2 is the processed display, matching the
             ' order btnSave_Click writes them.
-            LivePicture = System.Drawing.Image.FromFile(RecordsetName & "1.jpg")
+            ' A 32-bit copy: Mono's libgdiplus shows no 24-bit bitmap in a picture box.
+            LivePicture = New Bitmap(System.Drawing.Image.FromFile(RecordsetName & "1.jpg"))
 
 
         Catch ex As Exception
@@ -201,7 +202,7 @@ Partial Public Class frm_Monitor
         End Try
 
         Try
-            imgDisplay.Load(RecordsetName & "2.jpg")
+            imgDisplay.Image = New Bitmap(System.Drawing.Image.FromFile(RecordsetName & "2.jpg"))
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

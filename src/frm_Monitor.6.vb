@@ -333,7 +333,8 @@ Partial Public Class frm_Monitor
             VideoDepths(i) = c.depths
             Try
                 ' A missing JPEG shows a message and leaves that slot empty; loading continues.
-                VideoPicture(i) = System.Drawing.Image.FromFile(aFile & i.ToString("0000") & ".jpg")
+                ' A 32-bit copy: Mono's libgdiplus shows no 24-bit bitmap in a picture box.
+                VideoPicture(i) = New Bitmap(System.Drawing.Image.FromFile(aFile & i.ToString("0000") & ".jpg"))
             Catch ex As Exception
                 MsgBox(ex.Message)
             End Try

@@ -37,7 +37,10 @@ Public Class SaveLoadTests
                        Assert.Equal(950, high.Value)
                        Assert.NotSame(photo, m.LivePicture)
                        Assert.InRange(New Bitmap(m.LivePicture).GetPixel(320, 240).G, 140, 190)
-                       Assert.Equal(export & "scan2.jpg", m.imgDisplay.ImageLocation)
+                       Assert.Equal(New Bitmap(export & "scan2.jpg").GetPixel(320, 240), New Bitmap(m.imgDisplay.Image).GetPixel(320, 240))
+                       m.btnImageType1.PerformClick()
+                       Assert.Same(m.LivePicture, m.imgDisplay.Image)
+                       Assert.NotEqual(Imaging.PixelFormat.Format24bppRgb, m.imgDisplay.Image.PixelFormat)   ' Mono shows no 24-bit bitmap
                    End Sub)
     End Sub
 
@@ -70,7 +73,7 @@ Public Class SaveLoadTests
                        Assert.Equal(650, Find(Of TrackBar)(m, "trkMinDistance").Value)
                        Assert.Equal(950, Find(Of TrackBar)(m, "trkMaxDistance").Value)
                        Assert.InRange(New Bitmap(m.LivePicture).GetPixel(320, 240).G, 140, 190)
-                       Assert.Equal(client & "1_7_P2.jpg", m.imgDisplay.ImageLocation)
+                       Assert.Equal(New Bitmap(client & "1_7_P2.jpg").GetPixel(320, 240), New Bitmap(m.imgDisplay.Image).GetPixel(320, 240))
                    End Sub)
     End Sub
 

@@ -78,11 +78,14 @@ Public Class VideoTests
                        Using New Answers(Press("Open", typed:=target & "clip.r3v"))
                            m.btnVideoLoad.PerformClick()
                        End Using
+                       m.btnImageType1.PerformClick()
                        m.sbVideo.Value = m.sbVideo.Minimum                 ' the slider's first stop
                        Assert.Equal("1 / 4", Find(Of Label)(m, "lblFrame").Text)
                        For i = 1 To 4
                            Assert.Equal(recorded(i - 1), m.VideoDepths(i))
                            m.sbVideo.Value = i
+                           Assert.Same(m.LivePicture, m.imgDisplay.Image)
+                           Assert.NotEqual(Imaging.PixelFormat.Format24bppRgb, m.LivePicture.PixelFormat)   ' Mono shows no 24-bit bitmap
                            Assert.InRange(CInt(m.LivePicture.GetPixel(320, 240).R), {40, 120, 240, 40}(i - 1) - 8, {40, 120, 240, 40}(i - 1) + 8)
                        Next
                    End Sub)
