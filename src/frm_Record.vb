@@ -308,6 +308,7 @@ Public Class frm_Record
                 End Try
 
             End If
+            ColorBitmap.Dispose()
         End If
 
     End Sub
@@ -422,12 +423,12 @@ Public Class frm_Record
             Do
                 If ImageArray(x, y) > 0 Then
                     ShortDepth = ImageArray(x, y)
-                    ' Assigning to Short rounds the Double and throws OverflowException past
-                    ' 32767. Example: x 340, y 120, depth 1510 gives 1500 after the -10, so
-                    ' Z_Distance = 200 * 1500 * 0.0021 = 630 and Y_Distance = 100 * 1500 * 0.0021
-                    ' = 315.
-                    Z_Distance = (320 - y) * (ShortDepth + Data) * MMTo3D
-                    Y_Distance = (x - 240) * (ShortDepth + Data) * MMTo3D
+                    ' Offsets from the image centre (320, 240). Assigning to Short rounds the
+                    ' Double and throws OverflowException past 32767. Example: x 420, y 40, depth
+                    ' 1510 gives 1500 after the -10, so Z_Distance = 200 * 1500 * 0.0021 = 630
+                    ' and Y_Distance = 100 * 1500 * 0.0021 = 315.
+                    Z_Distance = (240 - y) * (ShortDepth + Data) * MMTo3D
+                    Y_Distance = (x - 320) * (ShortDepth + Data) * MMTo3D
                     ' Flip mirrors the horizontal axis and is checked by default, which turns the
                     ' 315 above into -315.
                     If chkFlipPLY.Checked Then Y_Distance = -Y_Distance
@@ -587,11 +588,11 @@ Public Class frm_Record
             Do
                 If ImageArray(x, y) > 0 Then
                     Deep = ImageArray(x, y)
-                    Z_Distance = (320 - y) * (Deep + Data) * MMTo3D
+                    Z_Distance = (240 - y) * (Deep + Data) * MMTo3D
                     If chkFlipPLY.Checked Then
-                        Y_Distance = -((x - 240) * (Deep + Data) * MMTo3D)
+                        Y_Distance = -((x - 320) * (Deep + Data) * MMTo3D)
                     Else
-                        Y_Distance = (x - 240) * (Deep + Data) * MMTo3D
+                        Y_Distance = (x - 320) * (Deep + Data) * MMTo3D
                     End If
 
                     Deep = FormatNumber(Deep, 2)
@@ -640,6 +641,7 @@ Public Class frm_Record
             Print(file, vbLf)
         End If
         FileClose()
+        picture_plot.Dispose()
         pbStatus.Visible = False
         Me.Cursor = Cursors.Default
 

@@ -146,8 +146,8 @@ Public Class frm_Settings
         ' === Video
         BodyScanK.INI.bas_INI_Function.INI_Write_String("Video", "RecordTime", txtRecordTime.Text)
         ' The value written runs 1 to 3, which matches the minus one on load. If none of the three
-        ' buttons is checked, the export quality index from above is written as it stands.
-        Dim FPS As Integer = Save_Quality
+        ' buttons is checked, the stored value is written back as it stands.
+        Dim FPS As Integer = BodyScanK.INI.bas_INI_Function.INI_Read_Integer("Video", "FPS", 1)
         If btn30fps.Checked = True Then
             FPS = 1
         End If

@@ -336,7 +336,7 @@ Public Class frm_Vollbild
         ' per row.
         XPos = CInt(e.X / XFactor - XAdd)
         YPos = CInt(e.Y / YFactor - YAdd)
-        If XPos > 0 And YPos < 480 And XPos > 0 And XPos < 640 Then
+        If XPos > 0 And YPos < 480 And YPos >= 0 And XPos < 640 Then
             ' Any exception from the depth lookup is caught, and the label keeps its previous
             ' text.
             Try
@@ -365,12 +365,16 @@ Public Class frm_Vollbild
         Dim bitmap1 = New Bitmap(640, 480, Imaging.PixelFormat.Format32bppRgb)
         Dim ColorY As Integer
         If PictureProfile = 2 Then
+            bitmap1.Dispose()
             bitmap1 = New Bitmap(imgDisplay.Image)
         End If
 
         ' Returns before assigning an image, so imgProfile keeps its last image while the cursor
         ' is outside the frame.
-        If XPos > 639 Or XPos < 1 Or YPos > 479 Or YPos < 0 Then Exit Sub
+        If XPos > 639 Or XPos < 1 Or YPos > 479 Or YPos < 0 Then
+            bitmap1.Dispose()
+            Exit Sub
+        End If
         ' Lines are drawn only when the cursor depth lies strictly between TopicalDistanceMin and
         ' TopicalDistanceMax. Otherwise the blank bitmap, or the plain copy in mode 2, is shown.
         If frm_Monitor.depths(XPos + YPos * 640) > frm_Monitor.TopicalDistanceMin And frm_Monitor.depths(XPos + YPos * 640) < frm_Monitor.TopicalDistanceMax Then
@@ -383,7 +387,7 @@ Public Class frm_Vollbild
                         ColorY = ColorY * (1 / ProfileSenibility)
                         ' Each offset dot is two pixels thick, which is why the second pixel (+1)
                         ' is also written.
-                        If (YPos + ColorY) > 0 And (YPos + ColorY) < 480 Then
+                        If (YPos + ColorY) > 0 And (YPos + ColorY) < 479 Then
                             bitmap1.SetPixel(i, YPos + ColorY, Color.Cyan)
                             bitmap1.SetPixel(i, YPos + ColorY + 1, Color.Cyan)
                         End If
@@ -396,7 +400,7 @@ Public Class frm_Vollbild
                     If var_Distanz > 0 Then
                         ColorY = frm_Monitor.depths(XPos + YPos * 640) * 1 - var_Distanz
                         ColorY = ColorY * (1 / ProfileSenibility)
-                        If XPos + ColorY > 0 And XPos + ColorY < 640 Then
+                        If XPos + ColorY > 0 And XPos + ColorY < 639 Then
                             bitmap1.SetPixel(XPos + ColorY, j, Color.Red)
                             bitmap1.SetPixel(XPos + 1 + ColorY, j, Color.Red)
                         End If
@@ -405,6 +409,8 @@ Public Class frm_Vollbild
             Catch ex As Exception
             End Try
         End If
+        ' imgProfile shows only what this method draws, so the picture it replaces is released.
+        If imgProfile.Image IsNot Nothing Then imgProfile.Image.Dispose()
         imgProfile.Image = bitmap1
         busy = False
     End Sub
@@ -421,7 +427,7 @@ Public Class frm_Vollbild
     Private Sub imgProfile_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles imgProfile.MouseMove
         XPos = CInt(e.X / XFactor - XAdd)
         YPos = CInt(e.Y / YFactor - YAdd)
-        If XPos > 0 And YPos < 480 And XPos > 0 And XPos < 640 Then
+        If XPos > 0 And YPos < 480 And YPos >= 0 And XPos < 640 Then
             Try
                 If frm_Monitor.depths(XPos + YPos * 640) > 0 Then
                     ' depths divided by 10 gives centimetres with one decimal. Example: 1234 shows
@@ -524,11 +530,12 @@ Public Class frm_Vollbild
         Dim lng_Pos As Integer
 
         ' Countdown step, once per 1000 ms tick. With BMIReportAuto = 3 the button shows (3), then
-        ' (2) and (1), and the report opens on the tick that reaches 0.
+        ' (2) and (1), and the report opens on the tick that reaches 0; with 0 it opens on the
+        ' next tick.
         If (btnReport.Tag >= 0) And (Trim(btnReport.Tag) <> "") Then
             btnReport.Tag = Val(btnReport.Tag) - 1
             btnReport.Text = "Report" & vbCrLf & "(" & Trim(btnReport.Tag) & ")"
-            If btnReport.Tag = 0 Then
+            If btnReport.Tag <= 0 Then
                 btnReport.Text = "Report"
                 btnReport.Tag = -1
                 btnReport_Click(sender, e)

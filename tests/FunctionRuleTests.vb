@@ -23,6 +23,15 @@ Public Class FunctionRuleTests
     End Sub
 
     <Fact>
+    Public Sub CreateKaliArray_ProjectsFromTheImageCentre()
+        Dim frame(307200) As Short
+        frame(300 + 240 * 640) = 1000 : frame(340 + 240 * 640) = 1000    ' 20 pixels either side of (320, 240)
+        Dim kali = DirectCast(CreateKaliArray(frame, 600, 1500), Short(,))
+        Assert.Equal({840, 0}, {UBound(kali, 1), UBound(kali, 2)})       ' (±20) * 990 * 0.0021 = ±42, in tenths
+        Assert.Equal({10000S, 10000S}, {kali(0, 0), kali(840, 0)})
+    End Sub
+
+    <Fact>
     Public Sub MirrorAndFlip_TurnTheFrameInPlace()
         Dim frame(307200) As Short
         frame(0) = 1 : frame(639) = 2 : frame(479 * 640) = 3 : frame(307200) = 9

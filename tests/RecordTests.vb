@@ -81,10 +81,11 @@ Public Class RecordTests
                                                  r.btnExportNOMODIFY.PerformClick()
                                                  coloured = File.ReadAllText(plyFolder & "PLYViewer.ply")
                                              End Sub)
-                       ' The first point is x 0, y 100 at 1000 mm: (0 - 240) * 990 * 0.0021, flipped, and (320 - 100) * 990 * 0.0021.
+                       ' The first point is x 0, y 100 at 1000 mm, offset from the centre (320, 240):
+                       ' (0 - 320) * 990 * 0.0021, flipped, and (240 - 100) * 990 * 0.0021.
                        Assert.Contains("element vertex 243200" & vbCrLf, plain)
-                       Assert.Contains("end_header" & vbCrLf & "499" & vbTab & "457" & vbTab & "1000" & vbCrLf, plain)
-                       Assert.Contains("property uchar blue" & vbCrLf & "end_header" & vbCrLf & String.Join(vbTab, 499, 457, 1000, shown.R, shown.G, shown.B) & vbCrLf, coloured)
+                       Assert.Contains("end_header" & vbCrLf & "665" & vbTab & "291" & vbTab & "1000" & vbCrLf, plain)
+                       Assert.Contains("property uchar blue" & vbCrLf & "end_header" & vbCrLf & String.Join(vbTab, 665, 291, 1000, shown.R, shown.G, shown.B) & vbCrLf, coloured)
                        Dim ply = plyFolder & "PLYViewer.ply"
                        Assert.Equal({ply, ply}, Arguments(plyFolder))
                    End Sub)

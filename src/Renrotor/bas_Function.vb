@@ -184,10 +184,11 @@ Namespace Renrotor
                         ScanPointCount = ScanPointCount + 1
                         Dim Depth As Short
                         Depth = NewDepth(x, y)
-                        ' Depth 1000 at row y = 220 gives (320 - 220) * (1000 - 10) * 0.0021 =
-                        ' 207.9, stored in the Short as 208 and as 2080 after the ×10 below.
-                        lineNumber = (320 - y) * (Depth + minDistancePLY) * scaleFactor
-                        PixelNumber = (x - 240) * (Depth + minDistancePLY) * scaleFactor
+                        ' Offsets from the image centre (320, 240). Depth 1000 at row y = 140 gives
+                        ' (240 - 140) * (1000 - 10) * 0.0021 = 207.9, stored in the Short as 208
+                        ' and as 2080 after the ×10 below.
+                        lineNumber = (240 - y) * (Depth + minDistancePLY) * scaleFactor
+                        PixelNumber = (x - 320) * (Depth + minDistancePLY) * scaleFactor
                         ' Values are kept in tenths. Depth * 10 must fit a Short, which holds only
                         ' while fMaxDistance is at most 3276.
                         Depth = Int(Depth * 10)
@@ -231,8 +232,8 @@ Namespace Renrotor
                     If NewDepth(x, y) > 0 Then
                         Dim Depth As Short
                         Depth = NewDepth(x, y)
-                        lineNumber = (320 - y) * (Depth + minDistancePLY) * scaleFactor
-                        PixelNumber = (x - 240) * (Depth + minDistancePLY) * scaleFactor
+                        lineNumber = (240 - y) * (Depth + minDistancePLY) * scaleFactor
+                        PixelNumber = (x - 320) * (Depth + minDistancePLY) * scaleFactor
                         Depth = Int(Depth * 10)
                         PixelNumber = Int(PixelNumber * 10)
                         lineNumber = Int(lineNumber * 10)
@@ -395,7 +396,7 @@ Namespace Renrotor
             PrintLine(FNr, fExportMinZ / 10, fExportMaxZ / 10)
 
             pbbar.Value = 0
-            pbbar.Maximum = 640
+            pbbar.Maximum = 480
             pbbar.Visible = True
 
 
