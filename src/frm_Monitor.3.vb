@@ -196,6 +196,8 @@ Partial Public Class frm_Monitor
 
         If FirstTime Then
             If Not InitScanner() Then
+                ' Start stays usable, so the user can try again once the scanner is connected.
+                btnStart.Enabled = True
                 Return
             End If
             FirstTime = False

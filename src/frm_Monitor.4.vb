@@ -111,6 +111,7 @@ Partial Public Class frm_Monitor
         frmR.DisplayPicture = 2
         ' Blocks until the dialog closes, so the wait cursor is reset only afterwards.
         frmR.ShowDialog()
+        frmR.Dispose()
 
         Cursor.Current = Cursors.Default
 
@@ -159,6 +160,7 @@ Partial Public Class frm_Monitor
         frmR.imgAnzeige.Image = CType(a, Image)
         frmR.imgColor.Image = CType(LivePicture, Image)
         frmR.ShowDialog()
+        frmR.Dispose()
 
         Cursor.Current = Cursors.Default
 
@@ -445,6 +447,7 @@ Partial Public Class frm_Monitor
                 HistoryX(HistoryIndex) = BalancePositionX
                 HistoryY(HistoryIndex) = BalancePositionY
 
+                If picCOG.Image IsNot Nothing Then picCOG.Image.Dispose()
                 picCOG.Image = New Bitmap(picCOG.Width, picCOG.Height)  'definieren einer neuen bitmap in der Größe der picturebox
                 g = Drawing.Graphics.FromImage(picCOG.Image)            'Festlegen der Grafikausgabe g auf das Bild in der picturebox
                 g.Clear(Color.Black)
@@ -456,7 +459,7 @@ Partial Public Class frm_Monitor
                     ' top-left corner.
                     rc.X = HistoryX(i)
                     rc.Y = HistoryY(i)
-                    g.FillEllipse(New SolidBrush(Color.Gray), rc)
+                    g.FillEllipse(Brushes.Gray, rc)
 
                 Next
 
@@ -471,7 +474,7 @@ Partial Public Class frm_Monitor
                 rc.Width = 20
                 rc.X = BalancePositionX - 10 ' abzüglich 1/2 breite (20px)
                 rc.Y = BalancePositionY - 10 ' abzüglich 1/2 breite (20px)
-                g.FillEllipse(New SolidBrush(Color.Red), rc)
+                g.FillEllipse(Brushes.Red, rc)
                 g.Dispose()
                 picCOG.Invalidate()
 
@@ -678,6 +681,8 @@ Handles picRightDown.MouseMove
     ''' </summary>
     Private Sub chkSet0_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles chkSet0.CheckedChanged
+        ' No frame received yet; there is nothing to sample.
+        If IsNothing(depths) Then Exit Sub
         If chkSet0.Checked = True Then
             ' Übernimmt die aktuelle Tiefeninformation
             ' im Label wird der Differenzwert angezeigt

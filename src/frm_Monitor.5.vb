@@ -411,8 +411,8 @@ Partial Public Class frm_Monitor
         ' sets 1200.
         NewValue = InputBox("Distance Max", "Renrotor", Int(trkMaxDistance.Value / 10))
 
-        If IsNumeric(NewValue) Then
-            ' After scaling by 10, the entry must lie within the slider's Minimum..Maximum.
+        ' After scaling by 10, an entry outside the slider's Minimum..Maximum is ignored.
+        If IsNumeric(NewValue) AndAlso NewValue * 10 >= trkMaxDistance.Minimum AndAlso NewValue * 10 <= trkMaxDistance.Maximum Then
             trkMaxDistance.Value = NewValue * 10
         End If
 
@@ -422,7 +422,7 @@ Partial Public Class frm_Monitor
 
         NewValue = InputBox("Distance Min", "Renrotor", Int(trkMinDistance.Value / 10))
 
-        If IsNumeric(NewValue) Then
+        If IsNumeric(NewValue) AndAlso NewValue * 10 >= trkMinDistance.Minimum AndAlso NewValue * 10 <= trkMinDistance.Maximum Then
             trkMinDistance.Value = NewValue * 10
         End If
 
@@ -491,9 +491,12 @@ Partial Public Class frm_Monitor
 
         If isRunning = False Then Exit Sub
 
-        If e.OpenDepthImageFrame() IsNot Nothing Then
+        ' Each frame is opened once and disposed once read, so the sensor gets its buffer back.
+        Dim DepthFrame As DepthImageFrame = e.OpenDepthImageFrame()
+        If DepthFrame IsNot Nothing Then
 
-            depths = e.OpenDepthImageFrame.ToDepthArray()
+            depths = DepthFrame.ToDepthArray()
+            DepthFrame.Dispose()
 
             ' Depth gets the same mirror and flip as the colour picture below, so both images stay
             ' aligned pixel for pixel.
@@ -529,13 +532,15 @@ Partial Public Class frm_Monitor
 
         '-- Verarbeitung Farbbild
 
-        If e.OpenColorImageFrame() IsNot Nothing Then
+        Dim ColorFrame As ColorImageFrame = e.OpenColorImageFrame()
+        If ColorFrame IsNot Nothing Then
             ' If the conversion fails, LivePicture keeps the previous frame.
             Try
-                LivePicture = e.OpenColorImageFrame.ToBitmap()
+                LivePicture = ColorFrame.ToBitmap()
             Catch ex As Exception
 
             End Try
+            ColorFrame.Dispose()
 
             If Mirror Then LivePicture.RotateFlip(RotateFlipType.RotateNoneFlipX)
             ' Rotate180FlipX has the same effect as a vertical flip.

@@ -84,13 +84,18 @@ Partial Public Class frm_Monitor
             ' ProgressBar throws if Value exceeds Maximum.
             If VideoTopicalFrame <= pbStatus.Maximum Then pbStatus.Value = VideoTopicalFrame
             ' If an event carries no depth frame, the slot keeps the array it already had.
-            If Not e.OpenDepthImageFrame() Is Nothing Then
-                depths = e.OpenDepthImageFrame().ToDepthArray()
+            ' Each frame is opened once and disposed once read, so the sensor gets its buffer back.
+            Dim DepthFrame As DepthImageFrame = e.OpenDepthImageFrame()
+            If Not DepthFrame Is Nothing Then
+                depths = DepthFrame.ToDepthArray()
                 VideoDepths(VideoTopicalFrame) = depths
+                DepthFrame.Dispose()
             End If
-            If Not e.OpenColorImageFrame Is Nothing Then
-                LivePicture = e.OpenColorImageFrame.ToBitmap
+            Dim ColorFrame As ColorImageFrame = e.OpenColorImageFrame()
+            If Not ColorFrame Is Nothing Then
+                LivePicture = ColorFrame.ToBitmap
                 VideoPicture(VideoTopicalFrame) = LivePicture
+                ColorFrame.Dispose()
             End If
         End If
     End Sub
@@ -103,9 +108,12 @@ Partial Public Class frm_Monitor
         pbStatus.Visible = False
         imgDisplay.BackColor = Color.Silver
         lbl_Recording.Visible = False
-        sbVideo.Minimum = 1
-        sbVideo.Maximum = VideoTopicalFrame
-        sbVideo.Value = 1
+        ' A stop before the first frame leaves the slider as it was, as the view below.
+        If VideoTopicalFrame > 0 Then
+            sbVideo.Minimum = 1
+            sbVideo.Maximum = VideoTopicalFrame
+            sbVideo.Value = 1
+        End If
         Timer.Enabled = False
         ' With no frames recorded, the view and the analysis buttons are left as they were.
         If VideoTopicalFrame > 0 Then
@@ -182,7 +190,9 @@ Partial Public Class frm_Monitor
                 Next
             Next
         Next
-        r = r.Clone()
+        ' A new array, so the recording keeps its frames and a pixel never in range stays 0, as
+        ' in btnMax and btnMin.
+        ReDim r(307200)
         For x = 1 To 639
             For y = 1 To 479
                 If DepthMean(x + y * 640) > 0 Then
@@ -307,8 +317,6 @@ Partial Public Class frm_Monitor
         Dim fs As Integer
         Dim c As Record_Structure
         ReDim c.depths(307200)
-        ' The picture array holds slots up to index 1000.
-        ReDim VideoPicture(1000)
         Dim A As New OpenFileDialog
         A.InitialDirectory = INI.INI_Read_String("Settings", "ExportPath", "")
         A.Filter = "Renrotor 3d (*.r3v)|*.r3v|All files (*.*)|*.*"
@@ -319,6 +327,9 @@ Partial Public Class frm_Monitor
 
         aFile = A.FileName
         If Not System.IO.File.Exists(aFile) Then Exit Sub
+        ' Emptied only once a file is chosen, so a cancelled load keeps the recording. The picture
+        ' array holds slots up to index 1000 and grows for a longer recording.
+        ReDim VideoPicture(1000)
         ' Drops the last four characters (".r3v") to get the base name the JPEGs were saved under.
         aFile = aFile.ToString().Substring(0, Len(aFile.ToString()) - 4)
 
@@ -331,6 +342,7 @@ Partial Public Class frm_Monitor
             FileGet(fs, c)
             i += 1
             VideoDepths(i) = c.depths
+            If i > UBound(VideoPicture) Then ReDim Preserve VideoPicture(i)
             Try
                 ' A missing JPEG shows a message and leaves that slot empty; loading continues.
                 ' A 32-bit copy: Mono's libgdiplus shows no 24-bit bitmap in a picture box.

@@ -150,7 +150,7 @@ Public Class MonitorViewTests
     End Sub
 
     <Fact>
-    Public Sub DistanceSliders_PushEachOtherAndIgnoreATypedNonNumber()
+    Public Sub DistanceSliders_PushEachOtherAndIgnoreATypedNonNumberOrOutOfRangeValue()
         OnUiThread(Sub()
                        Dim m = StartMonitor(NewFolder())
                        Dim minSlider = Find(Of TrackBar)(m, "trkMinDistance")
@@ -161,10 +161,13 @@ Public Class MonitorViewTests
                        maxSlider.Value = 900
                        Assert.Equal(899, minSlider.Value)
                        Assert.Equal("899", ReadIni("Distance", "DistanceLowUser"))
-                       Using New Answers(Press("OK", typed:="abc"))
+                       Using New Answers(Press("OK", typed:="abc"), Press("OK", typed:="9999"), Press("OK", typed:="-5"))
+                           Raise(Find(Of Label)(m, "lblMinDistance"), "OnDoubleClick", EventArgs.Empty)
+                           Raise(Find(Of Label)(m, "lblMaxDistance"), "OnDoubleClick", EventArgs.Empty)
                            Raise(Find(Of Label)(m, "lblMinDistance"), "OnDoubleClick", EventArgs.Empty)
                        End Using
                        Assert.Equal(899, minSlider.Value)
+                       Assert.Equal(900, maxSlider.Value)
                    End Sub)
     End Sub
 

@@ -12,6 +12,9 @@ Public Class VideoTests
                        Dim frame = Find(Of Label)(m, "lblFrame")
                        m.btnVideo.PerformClick()
                        Assert.True(m.grpVideo.Visible)
+                       m.btnVideoStart.PerformClick()
+                       m.btnVideoStop.PerformClick()                   ' before the first frame
+                       Assert.True(m.btnVideoStart.Enabled)
 
                        Raise(m, "OnKeyDown", New KeyEventArgs(Keys.PageDown))
                        Assert.True(m.lbl_Recording.Visible)
@@ -39,6 +42,7 @@ Public Class VideoTests
                        Assert.Equal(1100S, m.depths(P))
                        m.btnAverage.PerformClick()
                        Assert.Equal(750S, m.depths(P))
+                       Assert.Equal(0S, m.depths(0))                   ' row 0 is not averaged, as in max and min
                        m.btnMin.PerformClick()
                        Assert.Equal(750S, m.depths(P))
 
@@ -49,6 +53,11 @@ Public Class VideoTests
                        Assert.False(m.lbl_Recording.Visible)
                        Assert.InRange(m.pbStatus.Value, 3, 29)
                        Assert.Equal("1 / " & m.pbStatus.Value, frame.Text)
+                       Using New Answers(Press("Cancel"))
+                           m.btnVideoLoad.PerformClick()
+                       End Using
+                       m.sbVideo.Value = 2
+                       Assert.NotNull(m.LivePicture)                   ' a cancelled load keeps the pictures
                    End Sub)
     End Sub
 

@@ -52,6 +52,7 @@ End Class
 
 ''' <summary>One depth frame as the camera gives it: distance shifted left by 3, player bits 0.</summary>
 Public Class DepthImageFrame
+    Implements IDisposable
     Private ReadOnly pixels() As Short
 
     Friend Sub New(ByVal millimetres() As UShort)
@@ -74,10 +75,15 @@ Public Class DepthImageFrame
     Public Sub CopyPixelDataTo(ByVal pixelData() As Short)
         Array.Copy(pixels, pixelData, pixels.Length)
     End Sub
+
+    ''' <summary>The stand-in replays its frames, so a disposed frame keeps its pixels.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+    End Sub
 End Class
 
 ''' <summary>One colour frame: 32-bit BGRA bytes, row by row.</summary>
 Public Class ColorImageFrame
+    Implements IDisposable
     Private ReadOnly pixels() As Byte
 
     Friend Sub New(ByVal picture As Bitmap)
@@ -103,6 +109,10 @@ Public Class ColorImageFrame
 
     Public Sub CopyPixelDataTo(ByVal pixelData() As Byte)
         Array.Copy(pixels, pixelData, pixels.Length)
+    End Sub
+
+    ''' <summary>The stand-in replays its frames, so a disposed frame keeps its pixels.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
     End Sub
 End Class
 
