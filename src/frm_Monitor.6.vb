@@ -108,7 +108,7 @@ Partial Public Class frm_Monitor
         pbStatus.Visible = False
         imgDisplay.BackColor = Color.Silver
         lbl_Recording.Visible = False
-        ' A stop before the first frame leaves the slider as it was, as the view below.
+        ' A stop before the first frame leaves the slider as it was, like the view below.
         If VideoTopicalFrame > 0 Then
             sbVideo.Minimum = 1
             sbVideo.Maximum = VideoTopicalFrame
