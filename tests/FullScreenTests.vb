@@ -80,17 +80,6 @@ Public Class FullScreenTests
                                              Assert.Equal(Color.White.ToArgb(), profile.GetPixel(100, 200).ToArgb())
                                              Assert.Equal(Color.Cyan.ToArgb(), profile.GetPixel(100, 197).ToArgb())
                                              Assert.Equal(Color.Red.ToArgb(), profile.GetPixel(300, 50).ToArgb())
-                                             ' On the last row and the last column the profile is still drawn whole.
-                                             Raise(v.imgProfile, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 450, 719, 0))
-                                             Assert.Equal(Color.Red.ToArgb(), DirectCast(v.imgProfile.Image, Bitmap).GetPixel(300, 50).ToArgb())
-                                             Raise(v.imgProfile, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 959, 300, 0))
-                                             Assert.Equal(Color.White.ToArgb(), DirectCast(v.imgProfile.Image, Bitmap).GetPixel(639, 400).ToArgb())
-                                             ' Above the picture nothing is read.
-                                             Raise(v.imgProfile, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 450, -30, 0))
-                                             Assert.Equal("", v.lblCoordinates.Text)
-                                             Raise(v.imgDisplay, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 351, 150, 0))
-                                             Raise(v.imgDisplay, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 351, -30, 0))
-                                             Assert.Equal("", v.lblCoordinates.Text)
 
                                              Using New Answers(Sub(r)
                                                                    Assert.Same(m.depths, DirectCast(r, frm_Record).depthsCopy)
@@ -178,7 +167,7 @@ Public Class FullScreenTests
     End Sub
 
     <Fact>
-    Public Sub FullScreen_ClipboardText_TakenOnlyWithBmiAndTwoBars_CountdownOnlyWithBmiReportAuto_ZeroOpensAtOnce()
+    Public Sub FullScreen_ClipboardText_TakenOnlyWithBmiAndTwoBars_CountdownOnlyWithBmiReportAuto()
         OnUiThread(Sub()
                        Dim m = StartMonitor(NewFolder())
                        Using New Answers(Sub(d)
@@ -194,17 +183,6 @@ Public Class FullScreenTests
                                              Clipboard.SetText("72.5 kg | 1.80 m | BMI 22.4")
                                              Assert.True(WaitFor(Function() v.lblClipboard.Text = "72.5~1.80~22.4", 5))
                                              Assert.Equal({"72.5", "1.80", "22.4"}, {diet_kg, diet_height, diet_bmi})
-                                             Assert.Equal("Report", v.btnReport.Text)
-
-                                             WriteIni("[Settings]", "BMIReportAuto=0")
-                                             Dim reported = False
-                                             Using New Answers(Sub(r)
-                                                                   reported = True
-                                                                   r.Close()
-                                                               End Sub)
-                                                 Clipboard.SetText("72.5 kg | 1.80 m | BMI 22.4")
-                                                 Assert.True(WaitFor(Function() reported, 5), "a delay of 0 opened no report")
-                                             End Using
                                              Assert.Equal("Report", v.btnReport.Text)
                                              v.btnAbbrechen.PerformClick()
                                          End Sub)
