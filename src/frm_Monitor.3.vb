@@ -64,8 +64,8 @@ Partial Public Class frm_Monitor
         SpeedLoop_Depths = INI_Read_Integer("SpeedLoop", "Depths", 2)
         SpeedLoop_Combine = INI_Read_Integer("SpeedLoop", "Combine", 3)
 
-        UseBalaceBoard = INI_Read_Boolean("BalanceBoard", "UseBalanceBoard", False)
-        chkBalanceBoard.Visible = UseBalaceBoard
+        UseBalanceBoard = INI_Read_Boolean("BalanceBoard", "UseBalanceBoard", False)
+        chkBalanceBoard.Visible = UseBalanceBoard
         TL0 = INI_Read_Integer("BalanceBoard", "CalibrationTL0", 0) / 100
         TR0 = INI_Read_Integer("BalanceBoard", "CalibrationTR0", 0) / 100
         BL0 = INI_Read_Integer("BalanceBoard", "CalibrationBL0", 0) / 100

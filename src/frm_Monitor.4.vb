@@ -527,7 +527,7 @@ Partial Public Class frm_Monitor
             Try
                 prbRightUp.Maximum = TopicalDistanceMax - TopicalDistanceMin
                 prbRightUp.Value = depths(XPos2 + YPos2 * 640) - TopicalDistanceMin
-                lblRightUp.Text = (depths(XPos2 + YPos2 * 640) - TaraRightup - prbRightUp.Minimum).ToString
+                lblRightUp.Text = (depths(XPos2 + YPos2 * 640) - TaraRightUp - prbRightUp.Minimum).ToString
 
             Catch ex As Exception
                 lblRightUp.Text = ""
@@ -687,12 +687,12 @@ Handles picRightDown.MouseMove
             ' Übernimmt die aktuelle Tiefeninformation
             ' im Label wird der Differenzwert angezeigt
             TaraLeftUp = depths(XPos1 + YPos1 * 640)
-            TaraRightup = depths(XPos2 + YPos2 * 640)
+            TaraRightUp = depths(XPos2 + YPos2 * 640)
             TaraLeftDown = depths(XPos3 + YPos3 * 640)
             TaraRightDown = depths(XPos4 + YPos4 * 640)
         Else
             TaraLeftUp = 0
-            TaraRightup = 0
+            TaraRightUp = 0
             TaraLeftDown = 0
             TaraRightDown = 0
         End If

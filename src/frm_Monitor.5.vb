@@ -469,7 +469,7 @@ Partial Public Class frm_Monitor
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Smooth_Deepth(depths)
+        Smooth_Depth(depths)
     End Sub
 
     '*****************************************   BEGIN KINECT   *****************************************

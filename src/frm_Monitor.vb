@@ -107,7 +107,7 @@ Partial Public Class frm_Monitor
     Public TopicalDistanceMin As Integer = 0                         'Aktuelle Minimumdistance zum Zeitpunkt des Klicks auf Record
     Public TopicalDistanceMax As Integer = 0                         'Aktuelle Maximumdistance zum Zeitpunkt des Klicks auf Record
     Private TaraLeftUp As Double = 0
-    Private TaraRightup As Double = 0
+    Private TaraRightUp As Double = 0
     Private TaraLeftDown As Double = 0
     Private TaraRightDown As Double = 0
     ''' <summary>

@@ -217,7 +217,7 @@ Public Class frm_Record
 
             ' The note is prefilled with the balance-board and measurement readings shown on
             ' frm_Monitor, when those are in use.
-            If Renrotor.bas_Function.UseBalaceBoard = True Then
+            If Renrotor.bas_Function.UseBalanceBoard = True Then
                 Outputstring = Outputstring & "Front: " & frm_Monitor.lblBBTL.Text.ToString & "        " & frm_Monitor.lblBBTR.Text.ToString & vbNewLine
                 Outputstring = Outputstring & "Total:   " & frm_Monitor.lblBBTotal.Text.ToString & vbNewLine
                 Outputstring = Outputstring & "Back : " & frm_Monitor.lblBBBL.Text.ToString & "        " & frm_Monitor.lblBBBR.Text.ToString & vbNewLine

@@ -16,7 +16,7 @@ Public Class frm_Vollbild
     Dim XFactor, YFactor As Single
     Dim XAdd, YAdd As Integer
     Dim XPos, YPos As Integer
-    Dim ProfileSenibility As Integer
+    Dim ProfileSensibility As Integer
     Public PictureMulti As Boolean
     ''' <summary>
     ''' Profile mode: 0 off, 1 profile lines on black, 2 profile lines drawn over a copy of the
@@ -59,7 +59,7 @@ Public Class frm_Vollbild
             Flash.Visible = False
         End If
         frm_Vollbild_IsVisible = True
-        ProfileSenibility = INI_Read_Integer("Display", "ProfileSensibility", 8)
+        ProfileSensibility = INI_Read_Integer("Display", "ProfileSensibility", 8)
         If isRunning Then
             btnStart.Enabled = False
             btnPause.Enabled = True
@@ -384,7 +384,7 @@ Public Class frm_Vollbild
                     Dim var_Distanz = frm_Monitor.depths(i + YPos * 640) * 1
                     If var_Distanz > 0 Then
                         ColorY = frm_Monitor.depths(XPos + YPos * 640) * 1 - var_Distanz
-                        ColorY = ColorY * (1 / ProfileSenibility)
+                        ColorY = ColorY * (1 / ProfileSensibility)
                         ' Each offset dot is two pixels thick, which is why the second pixel (+1)
                         ' is also written.
                         If (YPos + ColorY) > 0 And (YPos + ColorY) < 479 Then
@@ -399,7 +399,7 @@ Public Class frm_Vollbild
                     Dim var_Distanz = frm_Monitor.depths(XPos + j * 640) * 1
                     If var_Distanz > 0 Then
                         ColorY = frm_Monitor.depths(XPos + YPos * 640) * 1 - var_Distanz
-                        ColorY = ColorY * (1 / ProfileSenibility)
+                        ColorY = ColorY * (1 / ProfileSensibility)
                         If XPos + ColorY > 0 And XPos + ColorY < 639 Then
                             bitmap1.SetPixel(XPos + ColorY, j, Color.Red)
                             bitmap1.SetPixel(XPos + 1 + ColorY, j, Color.Red)

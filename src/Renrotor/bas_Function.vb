@@ -32,7 +32,7 @@ Namespace Renrotor
         Public diet_kg As String
         Public diet_height As String
 
-        Public UseBalaceBoard As Boolean
+        Public UseBalanceBoard As Boolean
         Public load_measurement As Boolean
         Public diet_insoles As Boolean
         Public UseSmoothing As Boolean
@@ -696,8 +696,8 @@ Namespace Renrotor
         ''' Reading from the copy keeps averaged values out of later neighbourhoods. Borders are
         ''' untouched, and the function returns False on every path.
         ''' </summary>
-        Public Function Smooth_Deepth(ByVal Field As Short()) As Boolean
-            Smooth_Deepth = False
+        Public Function Smooth_Depth(ByVal Field As Short()) As Boolean
+            Smooth_Depth = False
 
             If IsNothing(Field) Then Return False
 
