@@ -299,7 +299,7 @@ Partial Public Class frm_Monitor
 
             test = depths(index)
 
-            If test >= TopicalDistanceMin And test <= TopicalDistanceMax Then
+            If test >= CurrentDistanceMin And test <= CurrentDistanceMax Then
                 RealWorldXYZ(test, 240 - DepthPoint.Y, DepthPoint.X - 320)
                 lblDepth.Text = "X: " & GetXYZ.x.ToString() & " - Y: " & GetXYZ.y.ToString() & " - z: " & GetXYZ.z.ToString()
             Else
@@ -320,8 +320,8 @@ Partial Public Class frm_Monitor
             End If
         End If
 
-        TopicalDistanceMin = trkMinDistance.Value
-        TopicalDistanceMax = trkMaxDistance.Value
+        CurrentDistanceMin = trkMinDistance.Value
+        CurrentDistanceMax = trkMaxDistance.Value
 
         SetMinMaxDistance()
 
@@ -337,13 +337,13 @@ Partial Public Class frm_Monitor
 
     Private Sub SetMinMaxDistance()
 
-        lblMinDistance.Text = (TopicalDistanceMin / 10).ToString("0.0") & " cm"
-        lblMaxDistance.Text = (TopicalDistanceMax / 10).ToString("0.0") & " cm"
+        lblMinDistance.Text = (CurrentDistanceMin / 10).ToString("0.0") & " cm"
+        lblMaxDistance.Text = (CurrentDistanceMax / 10).ToString("0.0") & " cm"
 
         If IsNothing(nui) Then Exit Sub
 
-        MaxDistanceThreshold = TopicalDistanceMax
-        MinDistanceThreshold = TopicalDistanceMin
+        MaxDistanceThreshold = CurrentDistanceMax
+        MinDistanceThreshold = CurrentDistanceMin
 
     End Sub
 
@@ -355,8 +355,8 @@ Partial Public Class frm_Monitor
             End If
         End If
 
-        TopicalDistanceMin = trkMinDistance.Value
-        TopicalDistanceMax = trkMaxDistance.Value
+        CurrentDistanceMin = trkMinDistance.Value
+        CurrentDistanceMax = trkMaxDistance.Value
 
         SetMinMaxDistance()
 

@@ -43,13 +43,13 @@ Partial Public Class frm_Monitor
 
         ' Übertrage die momentanen Variablen in die Form zum Anzeigen
         frm_Record.depthsCopy = depths
-        frm_Record.MaxDistance = TopicalDistanceMax
-        frm_Record.MinDistance = TopicalDistanceMin
+        frm_Record.MaxDistance = CurrentDistanceMax
+        frm_Record.MinDistance = CurrentDistanceMin
 
         Dim frmR As New frm_Record
         frmR.depthsCopy = depths
-        frmR.MaxDistance = TopicalDistanceMax
-        frmR.MinDistance = TopicalDistanceMin
+        frmR.MaxDistance = CurrentDistanceMax
+        frmR.MinDistance = CurrentDistanceMin
 
         ' Hole den Speicher des live-Bildes:
         ' so wie WriteDepthToPicture()
@@ -76,9 +76,9 @@ Partial Public Class frm_Monitor
                 ' 100000, low byte 160, then 100000 / 256 = 390.625, which the Integer stores as
                 ' 391, giving 135, then 2.
                 test = depths(xin + yin * 640) * 100
-                ' Depths outside TopicalDistanceMin to TopicalDistanceMax become black.
-                If test > TopicalDistanceMax * 100 Then test = 0
-                If test < TopicalDistanceMin * 100 Then test = 0
+                ' Depths outside CurrentDistanceMin to CurrentDistanceMax become black.
+                If test > CurrentDistanceMax * 100 Then test = 0
+                If test < CurrentDistanceMin * 100 Then test = 0
                 If test < 0 Then test = 0
                 b = test Mod 256
                 test = test / 256
@@ -103,7 +103,7 @@ Partial Public Class frm_Monitor
         a.UnlockBits(bmData)
 
         'Zeichnen:
-        frmR.imgTopical.Image = CType(a, Image)
+        frmR.imgCurrent.Image = CType(a, Image)
         frmR.imgColor.Image = CType(LivePicture, Image)
         frmR.imgDisplay.Image = imgDisplay.Image
         frmR.imgAnzeige.Image = imgDisplay.Image
@@ -133,19 +133,19 @@ Partial Public Class frm_Monitor
 
         ' Übertrage die momentanen Variablen in die Form zum Anzeigen
         frm_Record.depthsCopy = depths
-        frm_Record.MaxDistance = TopicalDistanceMax
-        frm_Record.MinDistance = TopicalDistanceMin
+        frm_Record.MaxDistance = CurrentDistanceMax
+        frm_Record.MinDistance = CurrentDistanceMin
 
         Dim frmR As New frm_Record
         frmR.depthsCopy = depths
-        frmR.MaxDistance = TopicalDistanceMax
-        frmR.MinDistance = TopicalDistanceMin
+        frmR.MaxDistance = CurrentDistanceMax
+        frmR.MinDistance = CurrentDistanceMin
 
         a = New Bitmap(640, 480)
         For x = 0 To a.Width - 1
             For y = 0 To a.Height - 1
                 frmR.depthsCopy(x + y * 640) = depths(x + y * 640)
-                If depths(x + y * 640) > TopicalDistanceMax Or depths(x + y * 640) < TopicalDistanceMin Then
+                If depths(x + y * 640) > CurrentDistanceMax Or depths(x + y * 640) < CurrentDistanceMin Then
                     z = 0
                 Else
                     ' Grey repeats every 25.5 depth units, e.g. depth 100 gives 1000 Mod 255 =
@@ -173,7 +173,7 @@ Partial Public Class frm_Monitor
 
     ''' <summary>
     ''' Renders the current depth frame into a new 640x480 bitmap in one of three styles, optionally
-    ''' blanks depths outside TopicalDistanceMin to TopicalDistanceMax, optionally highlights the
+    ''' blanks depths outside CurrentDistanceMin to CurrentDistanceMax, optionally highlights the
     ''' nearest region, then shows it in the full-screen or main view.
     ''' </summary>
     Private Sub LayerDisplay(ByVal TerminateBackground As Boolean, ByVal Style As Integer)
@@ -219,8 +219,8 @@ Partial Public Class frm_Monitor
                 tempWert = Int(tempWert)
 
                 If TerminateBackground Then
-                    If tempWert > TopicalDistanceMax Then tempWert = 0
-                    If tempWert < TopicalDistanceMin Then tempWert = 0
+                    If tempWert > CurrentDistanceMax Then tempWert = 0
+                    If tempWert < CurrentDistanceMin Then tempWert = 0
                 End If
 
                 If tempWert < 0 Then tempWert = 0
@@ -256,10 +256,10 @@ Partial Public Class frm_Monitor
 
                     Case 2
                         If tempWert > 0 Then
-                            ' Shifts depths so TopicalDistanceMin starts the colour scale and the
-                            ' span up to TopicalDistanceMax is its range; zero stays black.
-                            tempWert = tempWert - TopicalDistanceMin
-                            Dim maxTiefe As Integer = TopicalDistanceMax - TopicalDistanceMin
+                            ' Shifts depths so CurrentDistanceMin starts the colour scale and the
+                            ' span up to CurrentDistanceMax is its range; zero stays black.
+                            tempWert = tempWert - CurrentDistanceMin
+                            Dim maxTiefe As Integer = CurrentDistanceMax - CurrentDistanceMin
                             Dim c As Color = MapRainbowColor(tempWert, maxTiefe, 0)
                             r = c.R
                             g = c.G
@@ -286,7 +286,7 @@ Partial Public Class frm_Monitor
 
         ' Second pass on the raw depths: every nonzero pixel nearer than minWert plus the slider
         ' value is painted yellow, including pixels blanked above for lying below
-        ' TopicalDistanceMin.
+        ' CurrentDistanceMin.
         If HighlightShadow > 0 Then
             ' Schwarz einfärben
             For yi = 0 To a.Height - 1
@@ -516,8 +516,8 @@ Partial Public Class frm_Monitor
             Try
                 ' A Value outside Minimum to Maximum throws; the Catch then empties the label, so
                 ' out-of-range points show blank.
-                prbLeftUp.Maximum = TopicalDistanceMax - TopicalDistanceMin
-                prbLeftUp.Value = depths(XPos1 + YPos1 * 640) - TopicalDistanceMin
+                prbLeftUp.Maximum = CurrentDistanceMax - CurrentDistanceMin
+                prbLeftUp.Value = depths(XPos1 + YPos1 * 640) - CurrentDistanceMin
                 ' While chkSet0 is checked, this is the change since the tare was taken; otherwise
                 ' the tare is 0.
                 lblLeftUp.Text = (depths(XPos1 + YPos1 * 640) - TaraLeftUp - prbLeftUp.Minimum).ToString
@@ -525,24 +525,24 @@ Partial Public Class frm_Monitor
                 lblLeftUp.Text = ""
             End Try
             Try
-                prbRightUp.Maximum = TopicalDistanceMax - TopicalDistanceMin
-                prbRightUp.Value = depths(XPos2 + YPos2 * 640) - TopicalDistanceMin
+                prbRightUp.Maximum = CurrentDistanceMax - CurrentDistanceMin
+                prbRightUp.Value = depths(XPos2 + YPos2 * 640) - CurrentDistanceMin
                 lblRightUp.Text = (depths(XPos2 + YPos2 * 640) - TaraRightUp - prbRightUp.Minimum).ToString
 
             Catch ex As Exception
                 lblRightUp.Text = ""
             End Try
             Try
-                prbLeftDown.Maximum = TopicalDistanceMax - TopicalDistanceMin
-                prbLeftDown.Value = depths(XPos3 + YPos3 * 640) - TopicalDistanceMin
+                prbLeftDown.Maximum = CurrentDistanceMax - CurrentDistanceMin
+                prbLeftDown.Value = depths(XPos3 + YPos3 * 640) - CurrentDistanceMin
                 lblLeftDown.Text = (depths(XPos3 + YPos3 * 640) - TaraLeftDown - prbLeftDown.Minimum).ToString
 
             Catch ex As Exception
                 lblLeftDown.Text = ""
             End Try
             Try
-                prbRightDown.Maximum = TopicalDistanceMax - TopicalDistanceMin
-                prbRightDown.Value = depths(XPos4 + YPos4 * 640) - TopicalDistanceMin
+                prbRightDown.Maximum = CurrentDistanceMax - CurrentDistanceMin
+                prbRightDown.Value = depths(XPos4 + YPos4 * 640) - CurrentDistanceMin
                 lblRightDown.Text = (depths(XPos4 + YPos4 * 640) - TaraRightDown - prbRightDown.Minimum).ToString
 
             Catch ex As Exception

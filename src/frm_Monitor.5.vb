@@ -88,8 +88,8 @@ Partial Public Class frm_Monitor
         trkMaxDistance.Visible = False
 
         ' The INI keeps these presets in tenths of the slider unit. A stored 75 gives 750.
-        TopicalDistanceMin = INI_Read_Integer("Distance", "DistanceLowSet1", 75) * 10
-        TopicalDistanceMax = INI_Read_Integer("Distance", "DistanceHighSet1", 100) * 10
+        CurrentDistanceMin = INI_Read_Integer("Distance", "DistanceLowSet1", 75) * 10
+        CurrentDistanceMax = INI_Read_Integer("Distance", "DistanceHighSet1", 100) * 10
 
         SetMinMaxDistance()
     End Sub
@@ -98,8 +98,8 @@ Partial Public Class frm_Monitor
         trkMinDistance.Visible = False
         trkMaxDistance.Visible = False
 
-        TopicalDistanceMin = INI_Read_Integer("Distance", "DistanceLowSet2", 75) * 10
-        TopicalDistanceMax = INI_Read_Integer("Distance", "DistanceHighSet2", 150) * 10
+        CurrentDistanceMin = INI_Read_Integer("Distance", "DistanceLowSet2", 75) * 10
+        CurrentDistanceMax = INI_Read_Integer("Distance", "DistanceHighSet2", 150) * 10
 
         SetMinMaxDistance()
     End Sub
@@ -111,12 +111,12 @@ Partial Public Class frm_Monitor
         ' The user minimum is never below 600. A stored 400 gives 600. The user values are used
         ' without scaling.
         If INI_Read_Integer("Distance", "DistanceLowUser", 600) < 600 Then
-            TopicalDistanceMin = 600
+            CurrentDistanceMin = 600
         Else
-            TopicalDistanceMin = INI_Read_Integer("Distance", "DistanceLowUser", 600)
+            CurrentDistanceMin = INI_Read_Integer("Distance", "DistanceLowUser", 600)
         End If
 
-        TopicalDistanceMax = INI_Read_Integer("Distance", "DistanceHighUser", 1000)
+        CurrentDistanceMax = INI_Read_Integer("Distance", "DistanceHighUser", 1000)
 
         SetMinMaxDistance()
     End Sub
@@ -261,7 +261,7 @@ Partial Public Class frm_Monitor
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
         ' The window is scaled by 10 again for the record. A minimum of 750 is passed as 7500.
-        D3RecordsetExisting = CompareSave(depths, TopicalDistanceMin * 10, TopicalDistanceMax * 10, RecordsetName & ".r3d", pbStatus)
+        D3RecordsetExisting = CompareSave(depths, CurrentDistanceMin * 10, CurrentDistanceMax * 10, RecordsetName & ".r3d", pbStatus)
 
         Dim m_Image As System.Drawing.Image
         m_Image = LivePicture
@@ -503,7 +503,7 @@ Partial Public Class frm_Monitor
             If Mirror Then Mirror_Array(depths)
             If Flip Then Flip_Array(depths)
 
-            Smooth_Array(depths, TopicalDistanceMin, TopicalDistanceMax)
+            Smooth_Array(depths, CurrentDistanceMin, CurrentDistanceMax)
 
             s = s + 1
             ' Layers are redrawn only on every SpeedLoop_Depths-th processed depth frame. The

@@ -51,7 +51,7 @@ Partial Public Class frm_Monitor
             VideoDepths(X) = DepthArr
         Next
         pbStatus.Value = 0
-        VideoTopicalFrame = 0
+        VideoCurrentFrame = 0
         pbStatus.Maximum = VideoMaxFrames
         imgDisplay.Image = Nothing
         imgDisplay.BackColor = Color.Red
@@ -73,28 +73,28 @@ Partial Public Class frm_Monitor
         ' With VideoFrameRate 2, only events 2, 4, 6 and so on store a frame; setting 3 (7.5 fps)
         ' keeps every 4th.
         If t Mod If(VideoFrameRate = 3, 4, VideoFrameRate) = 0 Then
-            VideoTopicalFrame += 1
+            VideoCurrentFrame += 1
             ' Once the buffer is full the counter steps back to the last valid slot, so
-            ' VideoTopicalFrame ends equal to VideoMaxFrames.
-            If VideoTopicalFrame > VideoMaxFrames Then
-                VideoTopicalFrame -= 1
+            ' VideoCurrentFrame ends equal to VideoMaxFrames.
+            If VideoCurrentFrame > VideoMaxFrames Then
+                VideoCurrentFrame -= 1
                 btnVideoStop_Click(sender, e)
                 Exit Sub
             End If
             ' ProgressBar throws if Value exceeds Maximum.
-            If VideoTopicalFrame <= pbStatus.Maximum Then pbStatus.Value = VideoTopicalFrame
+            If VideoCurrentFrame <= pbStatus.Maximum Then pbStatus.Value = VideoCurrentFrame
             ' If an event carries no depth frame, the slot keeps the array it already had.
             ' Each frame is opened once and disposed once read, so the sensor gets its buffer back.
             Dim DepthFrame As DepthImageFrame = e.OpenDepthImageFrame()
             If Not DepthFrame Is Nothing Then
                 depths = DepthFrame.ToDepthArray()
-                VideoDepths(VideoTopicalFrame) = depths
+                VideoDepths(VideoCurrentFrame) = depths
                 DepthFrame.Dispose()
             End If
             Dim ColorFrame As ColorImageFrame = e.OpenColorImageFrame()
             If Not ColorFrame Is Nothing Then
                 LivePicture = ColorFrame.ToBitmap
-                VideoPicture(VideoTopicalFrame) = LivePicture
+                VideoPicture(VideoCurrentFrame) = LivePicture
                 ColorFrame.Dispose()
             End If
         End If
@@ -109,22 +109,22 @@ Partial Public Class frm_Monitor
         imgDisplay.BackColor = Color.Silver
         lbl_Recording.Visible = False
         ' A stop before the first frame leaves the slider as it was, like the view below.
-        If VideoTopicalFrame > 0 Then
+        If VideoCurrentFrame > 0 Then
             sbVideo.Minimum = 1
-            sbVideo.Maximum = VideoTopicalFrame
+            sbVideo.Maximum = VideoCurrentFrame
             sbVideo.Value = 1
         End If
         Timer.Enabled = False
         ' With no frames recorded, the view and the analysis buttons are left as they were.
-        If VideoTopicalFrame > 0 Then
+        If VideoCurrentFrame > 0 Then
             Dim X As Integer
             ' Mirror and Flip are applied to the whole recording after it stops, to picture and
             ' depth array alike, so both stay aligned.
             If Mirror = True Then
                 pbStatus.Value = 1
-                pbStatus.Maximum = VideoTopicalFrame
+                pbStatus.Maximum = VideoCurrentFrame
                 pbStatus.Visible = True
-                For X = 1 To VideoTopicalFrame
+                For X = 1 To VideoCurrentFrame
                     pbStatus.Value = X
                     Try
                         ' A slot whose colour frame never arrived holds Nothing; the empty Catch
@@ -139,9 +139,9 @@ Partial Public Class frm_Monitor
             End If
             If Flip = True Then
                 pbStatus.Value = 1
-                pbStatus.Maximum = VideoTopicalFrame
+                pbStatus.Maximum = VideoCurrentFrame
                 pbStatus.Visible = True
-                For X = 1 To VideoTopicalFrame
+                For X = 1 To VideoCurrentFrame
                     pbStatus.Value = X
                     Try
                         ' Rotate180FlipX is the same as a vertical flip.
@@ -159,8 +159,8 @@ Partial Public Class frm_Monitor
             sbVideo.Enabled = True
             btnVideoSave.Enabled = True
             btnRecord.Enabled = True
-            lblFrame.Text = "1 / " & VideoTopicalFrame
-            sbVideo.Maximum = VideoTopicalFrame
+            lblFrame.Text = "1 / " & VideoCurrentFrame
+            sbVideo.Maximum = VideoCurrentFrame
             sbVideo.Value = 1
             depths = VideoDepths(1)
             LivePicture = VideoPicture(1)
@@ -177,13 +177,13 @@ Partial Public Class frm_Monitor
         Dim x As Integer
         Dim y As Integer
         ReDim r(307200)
-        For x = 1 To VideoTopicalFrame
+        For x = 1 To VideoCurrentFrame
             r = VideoDepths(x)
             ' Row 0 and column 0 are skipped; pixel (x, y) sits at x + y * 640, e.g. (10, 2) is
             ' index 1290.
             For XX = 1 To 639
                 For YY = 1 To 479
-                    If r(XX + YY * 640) <= TopicalDistanceMax And r(XX + YY * 640) >= TopicalDistanceMin Then
+                    If r(XX + YY * 640) <= CurrentDistanceMax And r(XX + YY * 640) >= CurrentDistanceMin Then
                         DepthSum(XX + YY * 640) += r(XX + YY * 640)
                         DepthMean(XX + YY * 640) += 1
                     End If
@@ -213,11 +213,11 @@ Partial Public Class frm_Monitor
         Dim x As Integer
         Dim y As Integer
         Dim i As Integer
-        For i = 1 To VideoTopicalFrame
+        For i = 1 To VideoCurrentFrame
             t = VideoDepths(i)
             For x = 1 To 639
                 For y = 1 To 479
-                    If t(x + y * 640) <= TopicalDistanceMax And t(x + y * 640) >= TopicalDistanceMin Then
+                    If t(x + y * 640) <= CurrentDistanceMax And t(x + y * 640) >= CurrentDistanceMin Then
                         If t(x + y * 640) > m(x + y * 640) Then
                             m(x + y * 640) = t(x + y * 640)
                         End If
@@ -239,11 +239,11 @@ Partial Public Class frm_Monitor
         Dim x As Integer
         Dim y As Integer
         Dim i As Integer
-        For i = 1 To VideoTopicalFrame
+        For i = 1 To VideoCurrentFrame
             t = VideoDepths(i)
             For x = 1 To 639
                 For y = 1 To 479
-                    If t(x + y * 640) <= TopicalDistanceMax And t(x + y * 640) >= TopicalDistanceMin Then
+                    If t(x + y * 640) <= CurrentDistanceMax And t(x + y * 640) >= CurrentDistanceMin Then
                         If t(x + y * 640) < m(x + y * 640) Then
                             m(x + y * 640) = t(x + y * 640)
                         Else
@@ -294,7 +294,7 @@ Partial Public Class frm_Monitor
         ' Depth frames go into one .r3v file back to back; pictures go into separate JPEGs named
         ' base plus a four-digit frame number, e.g. frame 7 of "scan" becomes "scan0007.jpg".
         FileOpen(fs, aFile & ".r3v", OpenMode.Binary)
-        For i = 1 To VideoTopicalFrame
+        For i = 1 To VideoCurrentFrame
             c.depths = VideoDepths(i)
             FilePut(fs, c)
             Try
@@ -352,10 +352,10 @@ Partial Public Class frm_Monitor
             End Try
         Loop
         FileClose(fs)
-        VideoTopicalFrame = i
-        lblFrame.Text = "1 / " & VideoTopicalFrame
+        VideoCurrentFrame = i
+        lblFrame.Text = "1 / " & VideoCurrentFrame
         sbVideo.Minimum = 1
-        sbVideo.Maximum = VideoTopicalFrame
+        sbVideo.Maximum = VideoCurrentFrame
         sbVideo.Value = 1
         btnVideoSave.Enabled = True
         btnAverage.Enabled = True
@@ -381,7 +381,7 @@ Partial Public Class frm_Monitor
 
     Private Sub sbVideo_ValueChanged(sender As System.Object, e As System.EventArgs) Handles sbVideo.ValueChanged
         depths = VideoDepths(sbVideo.Value)
-        lblFrame.Text = sbVideo.Value & " / " & VideoTopicalFrame
+        lblFrame.Text = sbVideo.Value & " / " & VideoCurrentFrame
 
         Try
             LivePicture = VideoPicture(sbVideo.Value)
@@ -392,20 +392,20 @@ Partial Public Class frm_Monitor
     End Sub
 
     Private Sub sbVideo_Scroll(sender As System.Object, e As System.EventArgs) Handles sbVideo.Scroll
-        lblFrame.Text = sbVideo.Value & " / " & VideoTopicalFrame
+        lblFrame.Text = sbVideo.Value & " / " & VideoCurrentFrame
     End Sub
 
     ''' <summary>
     ''' Keeps frames 1 to the slider position; later slots stay in the arrays but lie beyond
-    ''' VideoTopicalFrame.
+    ''' VideoCurrentFrame.
     ''' </summary>
     Private Sub cutHigh_Click(sender As System.Object, e As System.EventArgs) Handles cutHigh.Click
-        VideoTopicalFrame = sbVideo.Value
-        lblFrame.Text = sbVideo.Value & " / " & VideoTopicalFrame
-        depths = VideoDepths(VideoTopicalFrame)
-        sbVideo.Maximum = VideoTopicalFrame
+        VideoCurrentFrame = sbVideo.Value
+        lblFrame.Text = sbVideo.Value & " / " & VideoCurrentFrame
+        depths = VideoDepths(VideoCurrentFrame)
+        sbVideo.Maximum = VideoCurrentFrame
         Try
-            LivePicture = VideoPicture(VideoTopicalFrame)
+            LivePicture = VideoPicture(VideoCurrentFrame)
         Catch ex As Exception
 
         End Try
@@ -420,16 +420,16 @@ Partial Public Class frm_Monitor
         Dim x As Integer
         Dim t As Integer
         t = sbVideo.Value
-        For x = 1 To VideoTopicalFrame - sbVideo.Value
+        For x = 1 To VideoCurrentFrame - sbVideo.Value
             VideoDepths(x) = VideoDepths(x + t)
             ' The bound check allows for a picture array shorter than the depth range.
             If Not VideoPicture Is Nothing AndAlso x + t <= UBound(VideoPicture) Then VideoPicture(x) = VideoPicture(x + t)
         Next
-        VideoTopicalFrame -= t
+        VideoCurrentFrame -= t
         sbVideo.Value = 1
-        lblFrame.Text = sbVideo.Value & " / " & VideoTopicalFrame
+        lblFrame.Text = sbVideo.Value & " / " & VideoCurrentFrame
         depths = VideoDepths(1)
-        sbVideo.Maximum = VideoTopicalFrame
+        sbVideo.Maximum = VideoCurrentFrame
         Try
             LivePicture = VideoPicture(1)
         Catch ex As Exception
@@ -477,7 +477,7 @@ Partial Public Class frm_Monitor
         SaveFile = c1.FileName
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
         ' CompareSave receives the distance limits multiplied by ten.
-        Dim isOK As Boolean = CompareSave(depths, TopicalDistanceMin * 10, TopicalDistanceMax * 10, SaveFile, pbStatus)
+        Dim isOK As Boolean = CompareSave(depths, CurrentDistanceMin * 10, CurrentDistanceMax * 10, SaveFile, pbStatus)
         System.Windows.Forms.Cursor.Current = Cursors.Default
     End Sub
 

@@ -104,8 +104,8 @@ Partial Public Class frm_Monitor
     Private trkYAddValue As Integer = 0
     Public isRunning As Boolean
     Public BBConnected As Boolean
-    Public TopicalDistanceMin As Integer = 0                         'Aktuelle Minimumdistance zum Zeitpunkt des Klicks auf Record
-    Public TopicalDistanceMax As Integer = 0                         'Aktuelle Maximumdistance zum Zeitpunkt des Klicks auf Record
+    Public CurrentDistanceMin As Integer = 0                         'Aktuelle Minimumdistance zum Zeitpunkt des Klicks auf Record
+    Public CurrentDistanceMax As Integer = 0                         'Aktuelle Maximumdistance zum Zeitpunkt des Klicks auf Record
     Private TaraLeftUp As Double = 0
     Private TaraRightUp As Double = 0
     Private TaraLeftDown As Double = 0
@@ -131,7 +131,7 @@ Partial Public Class frm_Monitor
     ''' <summary>
     ''' Both start at 0 until a video is loaded or recorded.
     ''' </summary>
-    Dim VideoTopicalFrame As Integer
+    Dim VideoCurrentFrame As Integer
     Dim VideoFrameRate As Integer
     ''' <summary>
     ''' This stays Nothing until it is sized with ReDim or assigned, so any access before a video

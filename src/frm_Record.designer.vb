@@ -29,7 +29,7 @@ Partial Class frm_Record
         Me.btnMeshlabServer = New System.Windows.Forms.Button()
         Me.btnSaveR3D = New System.Windows.Forms.Button()
         Me.btnSavePLY = New System.Windows.Forms.Button()
-        Me.imgTopical = New System.Windows.Forms.PictureBox()
+        Me.imgCurrent = New System.Windows.Forms.PictureBox()
         Me.imgDisplay = New System.Windows.Forms.PictureBox()
         Me.btnExportNOMODIFY = New System.Windows.Forms.Button()
         Me.btnExportPLY = New System.Windows.Forms.Button()
@@ -37,7 +37,7 @@ Partial Class frm_Record
         Me.btnSave = New System.Windows.Forms.Button()
         Me.btnCancel = New System.Windows.Forms.Button()
         Me.imgAnzeige = New System.Windows.Forms.PictureBox()
-        CType(Me.imgTopical, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.imgCurrent, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.imgDisplay, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.imgColor, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.imgAnzeige, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -115,15 +115,15 @@ Partial Class frm_Record
         Me.btnSavePLY.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         Me.btnSavePLY.UseVisualStyleBackColor = True
         '
-        'imgTopical
+        'imgCurrent
         '
-        Me.imgTopical.Location = New System.Drawing.Point(377, 502)
-        Me.imgTopical.Margin = New System.Windows.Forms.Padding(4)
-        Me.imgTopical.Name = "imgTopical"
-        Me.imgTopical.Size = New System.Drawing.Size(169, 119)
-        Me.imgTopical.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
-        Me.imgTopical.TabIndex = 38
-        Me.imgTopical.TabStop = False
+        Me.imgCurrent.Location = New System.Drawing.Point(377, 502)
+        Me.imgCurrent.Margin = New System.Windows.Forms.Padding(4)
+        Me.imgCurrent.Name = "imgCurrent"
+        Me.imgCurrent.Size = New System.Drawing.Size(169, 119)
+        Me.imgCurrent.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
+        Me.imgCurrent.TabIndex = 38
+        Me.imgCurrent.TabStop = False
         '
         'imgDisplay
         '
@@ -217,7 +217,7 @@ Partial Class frm_Record
         Me.Controls.Add(Me.pbStatus)
         Me.Controls.Add(Me.btnSavePLY)
         Me.Controls.Add(Me.chkFlipPLY)
-        Me.Controls.Add(Me.imgTopical)
+        Me.Controls.Add(Me.imgCurrent)
         Me.Controls.Add(Me.imgDisplay)
         Me.Controls.Add(Me.btnExportNOMODIFY)
         Me.Controls.Add(Me.btnExportPLY)
@@ -233,7 +233,7 @@ Partial Class frm_Record
         Me.Name = "frm_Record"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Record"
-        CType(Me.imgTopical, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.imgCurrent, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.imgDisplay, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.imgColor, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.imgAnzeige, System.ComponentModel.ISupportInitialize).EndInit()
@@ -249,7 +249,7 @@ Partial Class frm_Record
     Friend WithEvents btnExportPLY As Button
     Friend WithEvents btnExportNOMODIFY As Button
     Friend WithEvents imgDisplay As PictureBox
-    Friend WithEvents imgTopical As PictureBox
+    Friend WithEvents imgCurrent As PictureBox
     Friend WithEvents chkFlipPLY As CheckBox
     Friend WithEvents btnSavePLY As Button
     Friend WithEvents pbStatus As ProgressBar

@@ -21,7 +21,7 @@ Public Class frm_Record
     Public MaxDistance As Integer = 0
     Public MinDistance As Integer = 0
     ''' <summary>
-    ''' Set by the thumbnail clicks: 1 colour, 2 display, 3 topical, and 0 until one is clicked.
+    ''' Set by the thumbnail clicks: 1 colour, 2 display, 3 current, and 0 until one is clicked.
     ''' Export_PLY_Color shifts by the SetPoint offsets only for 1.
     ''' </summary>
     Public DisplayPicture As Integer
@@ -656,8 +656,8 @@ Public Class frm_Record
         Export_PLY_Color()
     End Sub
 
-    Private Sub imgTopical_Click(sender As Object, e As EventArgs) Handles imgTopical.Click
-        imgAnzeige.Image = imgTopical.Image
+    Private Sub imgCurrent_Click(sender As Object, e As EventArgs) Handles imgCurrent.Click
+        imgAnzeige.Image = imgCurrent.Image
         DisplayPicture = 3
     End Sub
 

@@ -375,9 +375,9 @@ Public Class frm_Vollbild
             bitmap1.Dispose()
             Exit Sub
         End If
-        ' Lines are drawn only when the cursor depth lies strictly between TopicalDistanceMin and
-        ' TopicalDistanceMax. Otherwise the blank bitmap, or the plain copy in mode 2, is shown.
-        If frm_Monitor.depths(XPos + YPos * 640) > frm_Monitor.TopicalDistanceMin And frm_Monitor.depths(XPos + YPos * 640) < frm_Monitor.TopicalDistanceMax Then
+        ' Lines are drawn only when the cursor depth lies strictly between CurrentDistanceMin and
+        ' CurrentDistanceMax. Otherwise the blank bitmap, or the plain copy in mode 2, is shown.
+        If frm_Monitor.depths(XPos + YPos * 640) > frm_Monitor.CurrentDistanceMin And frm_Monitor.depths(XPos + YPos * 640) < frm_Monitor.CurrentDistanceMax Then
             Try
                 For i = 1 To 639
                     bitmap1.SetPixel(i, YPos, Color.White)

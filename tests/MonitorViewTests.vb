@@ -110,7 +110,7 @@ Public Class MonitorViewTests
                        m.btnSetDistance1.Checked = True
                        Assert.Equal("70.0 cm", minLabel.Text)
                        Assert.Equal("90.0 cm", maxLabel.Text)
-                       Assert.Equal(900, m.TopicalDistanceMax)
+                       Assert.Equal(900, m.CurrentDistanceMax)
                        Assert.False(Find(Of TrackBar)(m, "trkMaxDistance").Visible)
                        m.btnSetDistanceUser.Checked = True
                        Assert.True(Find(Of TrackBar)(m, "trkMaxDistance").Visible)
@@ -128,7 +128,7 @@ Public Class MonitorViewTests
                        Assert.True(m.btnSetDistanceUser.Checked)
                        Assert.Equal(650, Find(Of TrackBar)(m, "trkMinDistance").Value)
                        Assert.Equal(1200, Find(Of TrackBar)(m, "trkMaxDistance").Value)
-                       Assert.Equal(1200, m.TopicalDistanceMax)
+                       Assert.Equal(1200, m.CurrentDistanceMax)
                    End Sub)
     End Sub
 
@@ -139,12 +139,12 @@ Public Class MonitorViewTests
                                 "DistanceLowSet2=80", "DistanceHighSet2=120", "DistanceLowUser=400", "DistanceHighUser=1500")
                        Dim m = StartMonitor(NewFolder())
                        Assert.True(m.btnSetDistance2.Checked)
-                       Assert.Equal(800, m.TopicalDistanceMin)
-                       Assert.Equal(1200, m.TopicalDistanceMax)
+                       Assert.Equal(800, m.CurrentDistanceMin)
+                       Assert.Equal(1200, m.CurrentDistanceMax)
                        Assert.Equal(600, Find(Of TrackBar)(m, "trkMinDistance").Value)
                        m.btnSetDistanceUser.Checked = True
-                       Assert.Equal(600, m.TopicalDistanceMin)
-                       Assert.Equal(1500, m.TopicalDistanceMax)
+                       Assert.Equal(600, m.CurrentDistanceMin)
+                       Assert.Equal(1500, m.CurrentDistanceMax)
                        Assert.Equal("3", ReadIni("Distance", "DistanceDefault"))
                    End Sub)
     End Sub

@@ -717,21 +717,21 @@ Namespace Renrotor
 
             For x = 1 To 640 - 2
                 For y = 1 To 480 - 2
-                    If NewDepth(x, y) >= frm_Monitor.TopicalDistanceMin And NewDepth(x, y) <= frm_Monitor.TopicalDistanceMax Then
+                    If NewDepth(x, y) >= frm_Monitor.CurrentDistanceMin And NewDepth(x, y) <= frm_Monitor.CurrentDistanceMax Then
 
                         Depth = 0
                         PointCounter = 0
-                        If NewDepth(x - 1, y - 1) >= frm_Monitor.TopicalDistanceMin And NewDepth(x - 1, y - 1) <= frm_Monitor.TopicalDistanceMax Then Depth = Depth + NewDepth(x - 1, y - 1) : PointCounter = PointCounter + 1
-                        If NewDepth(x - 0, y - 1) >= frm_Monitor.TopicalDistanceMin And NewDepth(x - 0, y - 1) <= frm_Monitor.TopicalDistanceMax Then Depth = Depth + NewDepth(x - 0, y - 1) : PointCounter = PointCounter + 1
-                        If NewDepth(x + 1, y - 1) >= frm_Monitor.TopicalDistanceMin And NewDepth(x + 1, y - 1) <= frm_Monitor.TopicalDistanceMax Then Depth = Depth + NewDepth(x + 1, y - 1) : PointCounter = PointCounter + 1
+                        If NewDepth(x - 1, y - 1) >= frm_Monitor.CurrentDistanceMin And NewDepth(x - 1, y - 1) <= frm_Monitor.CurrentDistanceMax Then Depth = Depth + NewDepth(x - 1, y - 1) : PointCounter = PointCounter + 1
+                        If NewDepth(x - 0, y - 1) >= frm_Monitor.CurrentDistanceMin And NewDepth(x - 0, y - 1) <= frm_Monitor.CurrentDistanceMax Then Depth = Depth + NewDepth(x - 0, y - 1) : PointCounter = PointCounter + 1
+                        If NewDepth(x + 1, y - 1) >= frm_Monitor.CurrentDistanceMin And NewDepth(x + 1, y - 1) <= frm_Monitor.CurrentDistanceMax Then Depth = Depth + NewDepth(x + 1, y - 1) : PointCounter = PointCounter + 1
 
-                        If NewDepth(x - 1, y - 0) >= frm_Monitor.TopicalDistanceMin And NewDepth(x - 1, y - 0) <= frm_Monitor.TopicalDistanceMax Then Depth = Depth + NewDepth(x - 1, y - 0) : PointCounter = PointCounter + 1
-                        If NewDepth(x - 0, y - 0) >= frm_Monitor.TopicalDistanceMin And NewDepth(x - 0, y - 0) <= frm_Monitor.TopicalDistanceMax Then Depth = Depth + NewDepth(x - 0, y - 0) : PointCounter = PointCounter + 1
-                        If NewDepth(x + 1, y - 0) >= frm_Monitor.TopicalDistanceMin And NewDepth(x + 1, y - 0) <= frm_Monitor.TopicalDistanceMax Then Depth = Depth + NewDepth(x + 1, y - 0) : PointCounter = PointCounter + 1
+                        If NewDepth(x - 1, y - 0) >= frm_Monitor.CurrentDistanceMin And NewDepth(x - 1, y - 0) <= frm_Monitor.CurrentDistanceMax Then Depth = Depth + NewDepth(x - 1, y - 0) : PointCounter = PointCounter + 1
+                        If NewDepth(x - 0, y - 0) >= frm_Monitor.CurrentDistanceMin And NewDepth(x - 0, y - 0) <= frm_Monitor.CurrentDistanceMax Then Depth = Depth + NewDepth(x - 0, y - 0) : PointCounter = PointCounter + 1
+                        If NewDepth(x + 1, y - 0) >= frm_Monitor.CurrentDistanceMin And NewDepth(x + 1, y - 0) <= frm_Monitor.CurrentDistanceMax Then Depth = Depth + NewDepth(x + 1, y - 0) : PointCounter = PointCounter + 1
 
-                        If NewDepth(x - 1, y + 1) >= frm_Monitor.TopicalDistanceMin And NewDepth(x - 1, y + 1) <= frm_Monitor.TopicalDistanceMax Then Depth = Depth + NewDepth(x - 1, y + 1) : PointCounter = PointCounter + 1
-                        If NewDepth(x - 0, y + 1) >= frm_Monitor.TopicalDistanceMin And NewDepth(x - 0, y + 1) <= frm_Monitor.TopicalDistanceMax Then Depth = Depth + NewDepth(x - 0, y + 1) : PointCounter = PointCounter + 1
-                        If NewDepth(x + 1, y + 1) >= frm_Monitor.TopicalDistanceMin And NewDepth(x + 1, y + 1) <= frm_Monitor.TopicalDistanceMax Then Depth = Depth + NewDepth(x + 1, y + 1) : PointCounter = PointCounter + 1
+                        If NewDepth(x - 1, y + 1) >= frm_Monitor.CurrentDistanceMin And NewDepth(x - 1, y + 1) <= frm_Monitor.CurrentDistanceMax Then Depth = Depth + NewDepth(x - 1, y + 1) : PointCounter = PointCounter + 1
+                        If NewDepth(x - 0, y + 1) >= frm_Monitor.CurrentDistanceMin And NewDepth(x - 0, y + 1) <= frm_Monitor.CurrentDistanceMax Then Depth = Depth + NewDepth(x - 0, y + 1) : PointCounter = PointCounter + 1
+                        If NewDepth(x + 1, y + 1) >= frm_Monitor.CurrentDistanceMin And NewDepth(x + 1, y + 1) <= frm_Monitor.CurrentDistanceMax Then Depth = Depth + NewDepth(x + 1, y + 1) : PointCounter = PointCounter + 1
 
                         If PointCounter > 0 Then
                             Depth = Depth / PointCounter
