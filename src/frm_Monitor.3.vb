@@ -171,12 +171,12 @@ Partial Public Class frm_Monitor
         Catch ex As Exception
             MsgBox(ex.Message)
 
-            Dim maldungtext As String
+            Dim meldungstext As String
 
-            maldungtext = "There is an Error during connection to the 3D-Device" & vbCrLf
-            maldungtext = maldungtext & "Please connect the Scanner and restart measurementsoftware"
+            meldungstext = "There is an Error during connection to the 3D-Device" & vbCrLf
+            meldungstext = meldungstext & "Please connect the Scanner and restart measurementsoftware"
 
-            MsgBox(maldungtext, MsgBoxStyle.Critical, "Renrotor")
+            MsgBox(meldungstext, MsgBoxStyle.Critical, "Renrotor")
 
             Return False
         End Try
@@ -293,14 +293,14 @@ Partial Public Class frm_Monitor
 
         Try
             Dim index As Integer
-            Dim test As Double
+            Dim depth As Double
 
             index = DepthPoint.X + (DepthPoint.Y * 640)
 
-            test = depths(index)
+            depth = depths(index)
 
-            If test >= CurrentDistanceMin And test <= CurrentDistanceMax Then
-                RealWorldXYZ(test, 240 - DepthPoint.Y, DepthPoint.X - 320)
+            If depth >= CurrentDistanceMin And depth <= CurrentDistanceMax Then
+                RealWorldXYZ(depth, 240 - DepthPoint.Y, DepthPoint.X - 320)
                 lblDepth.Text = "X: " & GetXYZ.x.ToString() & " - Y: " & GetXYZ.y.ToString() & " - z: " & GetXYZ.z.ToString()
             Else
                 lblDepth.Text = ""
@@ -450,7 +450,7 @@ Partial Public Class frm_Monitor
         Dim test_handle As Integer
         Dim pfad As String
 
-        Dim aktuelles_datum As String
+        Dim datensatz_nummer As String
 
         Dim verschluesselt As String
         Dim entschluesselt As String
@@ -464,7 +464,7 @@ Partial Public Class frm_Monitor
         dateiname = ""
         client_nummer = ""
         anmeldeart = ""
-        aktuelles_datum = ""
+        datensatz_nummer = ""
         pfad = ""
         verschluesselt = ""
 
@@ -485,7 +485,7 @@ Partial Public Class frm_Monitor
                 client_nummer = LineInput(test_handle)
             End If
             If Not EOF(test_handle) Then
-                aktuelles_datum = LineInput(test_handle)
+                datensatz_nummer = LineInput(test_handle)
             End If
             If Not EOF(test_handle) Then
                 pfad = LineInput(test_handle)
@@ -503,7 +503,7 @@ Partial Public Class frm_Monitor
 
         lblClient.Text = name_client & " " & vorname_client & " " & dateiname
         lblClientNumber.Text = client_nummer
-        lblRecordsetNumber.Text = aktuelles_datum
+        lblRecordsetNumber.Text = datensatz_nummer
         lblPath.Text = pfad
         grpClientinformation.Text = grpClientinformation.Text & " " & anmeldeart
 

@@ -28,7 +28,7 @@ Partial Public Class frm_Monitor
         Dim bmData As System.Drawing.Imaging.BitmapData
         Dim rec As Rectangle
 
-        Dim test As Integer
+        Dim scaledDepth As Integer
         Dim yin As Integer
         Dim xin As Integer
         Dim ptr As IntPtr
@@ -75,16 +75,16 @@ Partial Public Class frm_Monitor
                 ' Depth times 100 is split into bytes by repeated Mod/divide, e.g. 1000 gives
                 ' 100000, low byte 160, then 100000 / 256 = 390.625, which the Integer stores as
                 ' 391, giving 135, then 2.
-                test = depths(xin + yin * 640) * 100
+                scaledDepth = depths(xin + yin * 640) * 100
                 ' Depths outside CurrentDistanceMin to CurrentDistanceMax become black.
-                If test > CurrentDistanceMax * 100 Then test = 0
-                If test < CurrentDistanceMin * 100 Then test = 0
-                If test < 0 Then test = 0
-                b = test Mod 256
-                test = test / 256
-                g = test Mod 256
-                test = test / 256
-                r = test Mod 100
+                If scaledDepth > CurrentDistanceMax * 100 Then scaledDepth = 0
+                If scaledDepth < CurrentDistanceMin * 100 Then scaledDepth = 0
+                If scaledDepth < 0 Then scaledDepth = 0
+                b = scaledDepth Mod 256
+                scaledDepth = scaledDepth / 256
+                g = scaledDepth Mod 256
+                scaledDepth = scaledDepth / 256
+                r = scaledDepth Mod 100
 
                 ' Die Speicheradresse des gewünschten Pixels berechnen
                 ' Bytes pro Pixel ist 4 bei 32-Bit-Bildern
@@ -344,8 +344,6 @@ Partial Public Class frm_Monitor
         Dim winkelNullPunkt, i As Integer
         Dim BalancePositionX As Integer
         Dim BalancePositionY As Integer
-        Dim x As Double
-        Dim y As Double
         Dim l_oben, l_unten, l_rechts, l_links As Double
         Dim COG_HORY As Double
         Dim COG_VERT As Double
@@ -365,23 +363,20 @@ Partial Public Class frm_Monitor
                 lblBBTotal.Text = (ws.BalanceBoardState.WeightKg - TT0).ToString("0.0")
 
                 ' Centerof Gravity
-                x = 0
-                y = 0
                 l_unten = 0
                 l_oben = 0
                 l_rechts = 0
                 l_links = 0
 
-                ' x is the left pair of sensors, y the right pair.
-                x = ws.BalanceBoardState.SensorValuesKg.TopLeft - TL0 + (ws.BalanceBoardState.SensorValuesKg.BottomLeft - BL0)
-                y = ws.BalanceBoardState.SensorValuesKg.BottomRight - BR0 + (ws.BalanceBoardState.SensorValuesKg.TopRight - TR0)
+                l_links = ws.BalanceBoardState.SensorValuesKg.TopLeft - TL0 + (ws.BalanceBoardState.SensorValuesKg.BottomLeft - BL0)
+                l_rechts = ws.BalanceBoardState.SensorValuesKg.BottomRight - BR0 + (ws.BalanceBoardState.SensorValuesKg.TopRight - TR0)
                 l_unten = ws.BalanceBoardState.SensorValuesKg.BottomLeft - BL0 + (ws.BalanceBoardState.SensorValuesKg.BottomRight - BR0)
                 l_oben = ws.BalanceBoardState.SensorValuesKg.TopLeft - TL0 + (ws.BalanceBoardState.SensorValuesKg.TopRight - TR0)
 
                 ' Percent of the load on the right pair minus 50, so -50 to +50, e.g. left 30 kg,
                 ' right 10 kg gives 100 / 40 * 10 - 50 = -25. This is Double division, so an empty
                 ' board gives infinity or NaN instead of an exception.
-                COG_HORY = ((100 / (x + y)) * (y) - 50)
+                COG_HORY = ((100 / (l_links + l_rechts)) * (l_rechts) - 50)
                 ' Same scale for the bottom pair, positive when more load is on the bottom
                 ' sensors.
                 COG_VERT = ((100 / (l_unten + l_oben)) * (l_unten) - 50)
@@ -486,8 +481,8 @@ Partial Public Class frm_Monitor
         ' Messung von Punkten
         If chkMeasurement.Checked = True Then
 
-            Dim lblMeasurementyMM As Short
-            Dim lblMeasurementxMM As Short
+            Dim yMM As Short
+            Dim xMM As Short
             Dim zStr As String
             Dim yStr As String
             Dim xStr As String
@@ -501,14 +496,14 @@ Partial Public Class frm_Monitor
                 If depth >= 0 Then
 
                     ' Example: YPos 140, depth 1010 gives (100 * 1000) * 0.0021 = 210.
-                    lblMeasurementyMM = CShort(((240 - YPos) * (depth - 10)) * 0.0021) 'Höhe?
-                    lblMeasurementxMM = CShort(((XPos - 320)) * (depth - 10) * 0.0021) 'Breite
+                    yMM = CShort(((240 - YPos) * (depth - 10)) * 0.0021) 'Höhe?
+                    xMM = CShort(((XPos - 320)) * (depth - 10) * 0.0021) 'Breite
 
                     zStr = depth.ToString("0.00")
-                    yStr = lblMeasurementxMM.ToString("0.00")
-                    xStr = lblMeasurementyMM.ToString("0.00")
+                    xStr = xMM.ToString("0.00")
+                    yStr = yMM.ToString("0.00")
                 End If
-                lblDepth.Text = "x: " & yStr & " - y: " & xStr & " - z: " & zStr
+                lblDepth.Text = "x: " & xStr & " - y: " & yStr & " - z: " & zStr
             Catch ex As Exception
                 lblDepth.Text = ""
             End Try

@@ -14,27 +14,22 @@ Partial Public Class frm_Monitor
         If IsNothing(nui) Then Exit Sub
 
         If IsNothing(LivePicture) Then Exit Sub
-        Dim Zelle89 As New System.Drawing.Bitmap(640, 480)
-        Dim x, x2, y, y2 As Integer
-        Dim HeighX, HeighY, DistanceViaDepths As Integer
-
-        x = 0
-        y = 0
-        x2 = trkXAddValue
-        y2 = trkYAddValue
+        Dim CombinedPicture As New System.Drawing.Bitmap(640, 480)
+        Dim x, y As Integer
+        Dim ShiftedX, ShiftedY, DistanceViaDepths As Integer
 
         For x = 0 To LivePicture.Width - 1
             For y = 0 To LivePicture.Height - 1
-                HeighX = x + x2
-                HeighY = y + y2
+                ShiftedX = x + trkXAddValue
+                ShiftedY = y + trkYAddValue
 
                 ' The shifted position is clamped to the picture so GetPixel never reads outside
                 ' it. For example, x = 635 with a shift of 10 gives 645, which becomes 639, so the
                 ' edge column repeats.
-                If HeighX > LivePicture.Width - 1 Then HeighX = LivePicture.Width - 1
-                If HeighX < 0 Then HeighX = 0
-                If HeighY > LivePicture.Height - 1 Then HeighY = LivePicture.Height - 1
-                If HeighY < 0 Then HeighY = 0
+                If ShiftedX > LivePicture.Width - 1 Then ShiftedX = LivePicture.Width - 1
+                If ShiftedX < 0 Then ShiftedX = 0
+                If ShiftedY > LivePicture.Height - 1 Then ShiftedY = LivePicture.Height - 1
+                If ShiftedY < 0 Then ShiftedY = 0
 
                 ' The depth array is read as 640 values per row, so it must hold at least 640 x
                 ' 480 entries in the same row order as the colour picture. Both sides of the
@@ -44,23 +39,23 @@ Partial Public Class frm_Monitor
                 ' Both bounds are strict, so a pixel exactly at the minimum or maximum distance is
                 ' dimmed like one outside the range.
                 If DistanceViaDepths < MaxDistanceThreshold * 100 And DistanceViaDepths > MinDistanceThreshold * 100 Then
-                    Zelle89.SetPixel(x, y, LivePicture.GetPixel(HeighX, HeighY))
+                    CombinedPicture.SetPixel(x, y, LivePicture.GetPixel(ShiftedX, ShiftedY))
                 Else
                     ' Pixels outside the distance window are filled with a near-black dark red
                     ' instead of the camera colour.
-                    Zelle89.SetPixel(x, y, Color.FromArgb(20, 0, 0))
+                    CombinedPicture.SetPixel(x, y, Color.FromArgb(20, 0, 0))
                 End If
             Next
         Next
 
         ' The result goes to the full-screen form while it is open, otherwise to the main display.
         If frm_Vollbild_IsVisible Then
-            frmVollBild.imgDisplay.Image = Zelle89
+            frmVollBild.imgDisplay.Image = CombinedPicture
             If frmVollBild.PictureMulti Then
                 frmVollBild.imgReal.Image = LivePicture
             End If
         Else
-            imgDisplay.Image = Zelle89
+            imgDisplay.Image = CombinedPicture
         End If
     End Sub
     Private Sub createColorPicture()
@@ -474,7 +469,7 @@ Partial Public Class frm_Monitor
 
     '*****************************************   BEGIN KINECT   *****************************************
 
-    Private n, s, v As Integer
+    Private FrameEventCount, DepthFrameCount, CombineFrameCount As Integer
     Private Sub nui_VideoFrameReady(ByVal sender As Object, ByVal e As Microsoft.Kinect.ColorImageFrameReadyEventArgs)
     End Sub
     Private Sub nui_DepthFrameReady(ByVal sender As Object, ByVal e As Microsoft.Kinect.DepthImageFrameReadyEventArgs)
@@ -486,8 +481,8 @@ Partial Public Class frm_Monitor
 
         ' The counter also advances while paused, so only every SpeedLoop_FrameReady-th event is
         ' processed. With a value of 3, events 3, 6 and 9 are used.
-        n += 1
-        If n Mod SpeedLoop_FrameReady <> 0 Then Exit Sub
+        FrameEventCount += 1
+        If FrameEventCount Mod SpeedLoop_FrameReady <> 0 Then Exit Sub
 
         If isRunning = False Then Exit Sub
 
@@ -505,10 +500,10 @@ Partial Public Class frm_Monitor
 
             Smooth_Array(depths, CurrentDistanceMin, CurrentDistanceMax)
 
-            s = s + 1
+            DepthFrameCount = DepthFrameCount + 1
             ' Layers are redrawn only on every SpeedLoop_Depths-th processed depth frame. The
             ' combine form is refreshed on every SpeedLoop_Combine-th of those.
-            If s Mod SpeedLoop_Depths = 0 Then
+            If DepthFrameCount Mod SpeedLoop_Depths = 0 Then
                 ' While the combine form is open, this form does not draw layers.
                 If frm_Combine.Visible = False Then
                     '-- Layer bearbeiten
@@ -521,8 +516,8 @@ Partial Public Class frm_Monitor
                 End If
 
                 If frm_Combine.Visible Then
-                    v = v + 1
-                    If v Mod SpeedLoop_Combine = 0 Then
+                    CombineFrameCount = CombineFrameCount + 1
+                    If CombineFrameCount Mod SpeedLoop_Combine = 0 Then
                         frm_Combine.frm_Combine_Aufrufen()
                     End If
                 End If

@@ -8,7 +8,7 @@ Partial Public Class frm_Monitor
     ''' <summary>
     ''' Counts every AllFramesReady event, kept or not, so the modulo test can thin the stream.
     ''' </summary>
-    Private t As Integer
+    Private VideoEventCount As Integer
 
     ' ************************************************************************************
     'Structure for the recording function
@@ -69,10 +69,10 @@ Partial Public Class frm_Monitor
     End Sub
 
     Private Sub VideoAllFramesReady(sender As Object, e As AllFramesReadyEventArgs)
-        t += 1
+        VideoEventCount += 1
         ' With VideoFrameRate 2, only events 2, 4, 6 and so on store a frame; setting 3 (7.5 fps)
         ' keeps every 4th.
-        If t Mod If(VideoFrameRate = 3, 4, VideoFrameRate) = 0 Then
+        If VideoEventCount Mod If(VideoFrameRate = 3, 4, VideoFrameRate) = 0 Then
             VideoCurrentFrame += 1
             ' Once the buffer is full the counter steps back to the last valid slot, so
             ' VideoCurrentFrame ends equal to VideoMaxFrames.

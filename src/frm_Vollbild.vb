@@ -285,11 +285,11 @@ Public Class frm_Vollbild
     End Sub
 
     Private Sub btnAbbrechen_Click(sender As System.Object, e As System.EventArgs) Handles btnAbbrechen.Click
-        Dim lng_Input As String
+        Dim var_Input As String
         ' In this mode closing asks for a code. A mismatch returns without closing.
         If diet_insoles Then
-            lng_Input = InputBox("Please input Code", "Northwind Scan", "")
-            If Trim(lng_Input) <> "0000" Then Exit Sub
+            var_Input = InputBox("Please input Code", "Northwind Scan", "")
+            If Trim(var_Input) <> "0000" Then Exit Sub
         End If
         ' Hands the last displayed image back to the monitor form before closing.
         frm_Monitor.imgDisplay.Image = imgDisplay.Image
