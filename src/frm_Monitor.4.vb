@@ -496,8 +496,8 @@ Partial Public Class frm_Monitor
                 If depth >= 0 Then
 
                     ' Example: YPos 140, depth 1010 gives (100 * 1000) * 0.0021 = 210.
-                    yMM = CShort(((240 - YPos) * (depth - 10)) * 0.0021) 'Höhe?
-                    xMM = CShort(((XPos - 320)) * (depth - 10) * 0.0021) 'Breite
+                    yMM = CShort(((240 - YPos) * (depth + minDistancePLY)) * scaleFactor) 'Höhe?
+                    xMM = CShort(((XPos - 320)) * (depth + minDistancePLY) * scaleFactor) 'Breite
 
                     zStr = depth.ToString("0.00")
                     xStr = xMM.ToString("0.00")

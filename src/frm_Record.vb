@@ -79,8 +79,6 @@ Public Class frm_Record
 
         Me.Cursor = Cursors.WaitCursor
 
-        Dim col As Color
-
         x = 0
         Do
             y = 0
@@ -324,11 +322,9 @@ Public Class frm_Record
         Dim ImageArray(,) As Short
         Dim point As Integer
         Dim file As Integer
-        Dim Data As Integer
         Dim ShortDepth As Short
         Dim Y_Distance As Short
         Dim Z_Distance As Short
-        Dim MMTo3D As Double
 
         Dim CRLF As Boolean
 
@@ -336,9 +332,6 @@ Public Class frm_Record
 
         PLYFile = ""
         file = 0
-        Data = -10
-
-        MMTo3D = 0.0021
 
         Me.Cursor = Cursors.WaitCursor
 
@@ -427,8 +420,8 @@ Public Class frm_Record
                     ' Double and throws OverflowException past 32767. Example: x 420, y 40, depth
                     ' 1510 gives 1500 after the -10, so Z_Distance = 200 * 1500 * 0.0021 = 630
                     ' and Y_Distance = 100 * 1500 * 0.0021 = 315.
-                    Z_Distance = (240 - y) * (ShortDepth + Data) * MMTo3D
-                    Y_Distance = (x - 320) * (ShortDepth + Data) * MMTo3D
+                    Z_Distance = (240 - y) * (ShortDepth + Renrotor.bas_Function.minDistancePLY) * Renrotor.bas_Function.scaleFactor
+                    Y_Distance = (x - 320) * (ShortDepth + Renrotor.bas_Function.minDistancePLY) * Renrotor.bas_Function.scaleFactor
                     ' Flip mirrors the horizontal axis and is checked by default, which turns the
                     ' 315 above into -315.
                     If chkFlipPLY.Checked Then Y_Distance = -Y_Distance
@@ -483,13 +476,10 @@ Public Class frm_Record
         Dim ImageArray(,) As Short
         Dim point As Integer
         Dim file As Integer
-        Dim Data As Integer
-        Dim ShortDepth As Short
         Dim Y_Distance As Short
         Dim Z_Distance As Short
-        Dim MMTo3D As Double
 
-        Dim CRLF As New Boolean
+        Dim CRLF As Boolean
         Dim Deep As Int64
         Dim XDeep As Integer
         Dim YDeep As Integer
@@ -499,9 +489,6 @@ Public Class frm_Record
         CRLF = INI.bas_INI_Function.INI_Read_Boolean("PLYSettings", "CRLF", True)
         PLYFile = ""
         file = 0
-        Data = -10
-
-        MMTo3D = 0.0021
 
         Me.Cursor = Cursors.WaitCursor
 
@@ -588,11 +575,11 @@ Public Class frm_Record
             Do
                 If ImageArray(x, y) > 0 Then
                     Deep = ImageArray(x, y)
-                    Z_Distance = (240 - y) * (Deep + Data) * MMTo3D
+                    Z_Distance = (240 - y) * (Deep + Renrotor.bas_Function.minDistancePLY) * Renrotor.bas_Function.scaleFactor
                     If chkFlipPLY.Checked Then
-                        Y_Distance = -((x - 320) * (Deep + Data) * MMTo3D)
+                        Y_Distance = -((x - 320) * (Deep + Renrotor.bas_Function.minDistancePLY) * Renrotor.bas_Function.scaleFactor)
                     Else
-                        Y_Distance = (x - 320) * (Deep + Data) * MMTo3D
+                        Y_Distance = (x - 320) * (Deep + Renrotor.bas_Function.minDistancePLY) * Renrotor.bas_Function.scaleFactor
                     End If
 
                     Deep = FormatNumber(Deep, 2)

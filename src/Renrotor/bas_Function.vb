@@ -42,7 +42,7 @@ Namespace Renrotor
         Public ExportMinZ As Short
         Public ExportMaxZ As Short
 
-        Public Const minDistancePLY As Integer = -10
+        Public Const minDistancePLY As Integer = -10      'korregierung von Punkt zu Scheitelpunkt
         Public Const scaleFactor As Double = 0.0021
 
 
@@ -144,16 +144,12 @@ Namespace Renrotor
         ''' </summary>
         Public Function CreateKaliArray(ByVal fDepths As Short(), ByVal fMinDistance As Integer, ByVal fMaxDistance As Integer) As Array
 
-            Dim SliceZ As Boolean
             Dim MinX, MaxX, MinY, MaxY, MinZ, MaxZ As Integer
             Dim lineNumber As Short
             Dim PixelNumber As Short
 
             If IsNothing(fDepths) Then Return Nothing
 
-
-            Dim minDistancePLY As Integer = bas_Function.minDistancePLY      'korregierung von Punkt zu Scheitelpunkt
-            Dim scaleFactor As Double = bas_Function.scaleFactor
 
             Dim ScanPointCount As Integer = 0
 
