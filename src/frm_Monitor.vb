@@ -2,7 +2,6 @@ Imports Coding4Fun.Kinect.WinForm
 Imports System
 Imports Microsoft.Kinect
 Imports Microsoft.Win32
-Imports BodyScanK.Common
 Imports WiimoteLib
 
 
