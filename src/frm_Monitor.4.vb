@@ -89,9 +89,9 @@ Partial Public Class frm_Monitor
                 ' Die Speicheradresse des gewünschten Pixels berechnen
                 ' Bytes pro Pixel ist 4 bei 32-Bit-Bildern
                 Datenposition = (yin * a.Width + xin) * 4   ' durch Datentyp "byte" bereits *4 umgerechnet
-                rgbValues(Datenposition) = Int(r)       ' B
-                rgbValues(Datenposition + 1) = Int(g)   ' G
-                rgbValues(Datenposition + 2) = Int(b)   ' R
+                rgbValues(Datenposition) = r       ' B
+                rgbValues(Datenposition + 1) = g   ' G
+                rgbValues(Datenposition + 2) = b   ' R
 
             Next
         Next
@@ -103,8 +103,8 @@ Partial Public Class frm_Monitor
         a.UnlockBits(bmData)
 
         'Zeichnen:
-        frmR.imgCurrent.Image = CType(a, Image)
-        frmR.imgColor.Image = CType(LivePicture, Image)
+        frmR.imgCurrent.Image = a
+        frmR.imgColor.Image = LivePicture
         frmR.imgDisplay.Image = imgDisplay.Image
         frmR.imgAnzeige.Image = imgDisplay.Image
         'Die Sekundäranzeige von frmRecord einstellen
@@ -157,8 +157,8 @@ Partial Public Class frm_Monitor
             Next
         Next
         'Zeichnen:
-        frmR.imgAnzeige.Image = CType(a, Image)
-        frmR.imgColor.Image = CType(LivePicture, Image)
+        frmR.imgAnzeige.Image = a
+        frmR.imgColor.Image = LivePicture
         frmR.ShowDialog()
         frmR.Dispose()
 
@@ -216,7 +216,6 @@ Partial Public Class frm_Monitor
         For yi = 0 To a.Height - 1
             For xi = 0 To a.Width - 1
                 tempWert = depths(xi + yi * 640)
-                tempWert = Int(tempWert)
 
                 If TerminateBackground Then
                     If tempWert > CurrentDistanceMax Then tempWert = 0
@@ -277,9 +276,9 @@ Partial Public Class frm_Monitor
                 Datenposition = (yi * a.Width + xi) * 4
                 ' Conversion to Byte throws on values outside 0 to 255, so each style must keep r,
                 ' g and b in that range.
-                rgbValues(Datenposition) = Int(b)
-                rgbValues(Datenposition + 1) = Int(g)
-                rgbValues(Datenposition + 2) = Int(r)
+                rgbValues(Datenposition) = b
+                rgbValues(Datenposition + 1) = g
+                rgbValues(Datenposition + 2) = r
 
             Next
         Next
@@ -297,9 +296,9 @@ Partial Public Class frm_Monitor
                         g = tempWert
                         r = tempWert
                         Datenposition = (yi * a.Width + xi) * 4
-                        rgbValues(Datenposition) = CType(Int(b), Byte) '  Blau
-                        rgbValues(Datenposition + 1) = CType(Int(g), Byte)  ' Grün
-                        rgbValues(Datenposition + 2) = CType(Int(r), Byte) '  Rot
+                        rgbValues(Datenposition) = b '  Blau
+                        rgbValues(Datenposition + 1) = g  ' Grün
+                        rgbValues(Datenposition + 2) = r '  Rot
                     End If
                 Next
             Next
@@ -314,13 +313,13 @@ Partial Public Class frm_Monitor
 
         ' Übertragen an die Anzeige:
         If frm_Vollbild_IsVisible Then
-            frmVollBild.imgDisplay.Image = CType(a, Image)
+            frmVollBild.imgDisplay.Image = a
             frmVollBild.imgDisplay.Invalidate()
             ' The live colour picture is only passed on in multi-picture mode.
-            If frmVollBild.PictureMulti = True Then frmVollBild.imgReal.Image = CType(LivePicture, Image)
+            If frmVollBild.PictureMulti = True Then frmVollBild.imgReal.Image = LivePicture
 
         Else
-            imgDisplay.Image = CType(a, Image)
+            imgDisplay.Image = a
             imgDisplay.Invalidate()
 
         End If

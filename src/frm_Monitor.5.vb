@@ -166,7 +166,7 @@ Partial Public Class frm_Monitor
             ' Drops the 4-character ".r3d" so the base name can take the photo suffixes.
             ' "C:\scan\a.r3d" becomes "C:\scan\a", and its photos are "C:\scan\a1.jpg" and
             ' "C:\scan\a2.jpg".
-            RecordsetName = RecordsetName.ToString.Substring(0, Len(RecordsetName.ToString) - 4)
+            RecordsetName = RecordsetName.Substring(0, Len(RecordsetName) - 4)
 
         End If
 
@@ -234,7 +234,7 @@ Partial Public Class frm_Monitor
 
         ' The folder is stored before the name is asked, so it is kept even if the name prompt is
         ' cancelled.
-        INI_Write_String("Settings", "ExportPath", fdb.SelectedPath.ToString)
+        INI_Write_String("Settings", "ExportPath", fdb.SelectedPath)
 
         RecordsetName = InputBox("Please input Filename", "Renrotor")
 
@@ -245,31 +245,25 @@ Partial Public Class frm_Monitor
         ' A root such as "C:\" already ends in the separator, so adding another would give
         ' "C:\\name". The separator is the system's, because Image.Save below gets the path as
         ' it stands (under Mono a "\" would become part of the file name).
-        If fdb.SelectedPath.ToString.Substring(Len(fdb.SelectedPath.ToString) - 1) = Path.DirectorySeparatorChar Then
+        If fdb.SelectedPath.Substring(Len(fdb.SelectedPath) - 1) = Path.DirectorySeparatorChar Then
             RecordsetName = fdb.SelectedPath & RecordsetName
         Else
             RecordsetName = fdb.SelectedPath & Path.DirectorySeparatorChar & RecordsetName
         End If
 
-        Dim D3RecordsetExisting As Boolean
-
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
         ' The window is scaled by 10 again for the record. A minimum of 750 is passed as 7500.
-        D3RecordsetExisting = CompareSave(depths, CurrentDistanceMin * 10, CurrentDistanceMax * 10, RecordsetName & ".r3d", pbStatus)
-
-        Dim m_Image As System.Drawing.Image
-        m_Image = LivePicture
+        CompareSave(depths, CurrentDistanceMin * 10, CurrentDistanceMax * 10, RecordsetName & ".r3d", pbStatus)
 
         Try
-            m_Image.Save(RecordsetName & "1.jpg", Imaging.ImageFormat.Jpeg)
+            LivePicture.Save(RecordsetName & "1.jpg", Imaging.ImageFormat.Jpeg)
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
 
-        m_Image = imgDisplay.Image
         Try
-            m_Image.Save(RecordsetName & "2.jpg", Imaging.ImageFormat.Jpeg)
+            imgDisplay.Image.Save(RecordsetName & "2.jpg", Imaging.ImageFormat.Jpeg)
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

@@ -275,14 +275,14 @@ Partial Public Class frm_Monitor
         If fld.ShowDialog() = DialogResult.Cancel Then
             Exit Sub
         End If
-        INI.INI_Write_String("Settings", "ExportPath", fld.SelectedPath.ToString())
+        INI.INI_Write_String("Settings", "ExportPath", fld.SelectedPath)
 
         aFile = InputBox("Please input Filename", "Renrotor")
         If Trim(aFile) = "" Then Exit Sub
         ' The separator is added only when the chosen folder does not already end in it, as a
         ' drive root does. It is the system's, because pic.Save below gets the path as it stands
         ' (under Mono a "\" would become part of the file name).
-        If fld.SelectedPath.ToString().Substring(Len(fld.SelectedPath.ToString()) - 1) = IO.Path.DirectorySeparatorChar Then
+        If fld.SelectedPath.Substring(Len(fld.SelectedPath) - 1) = IO.Path.DirectorySeparatorChar Then
             aFile = fld.SelectedPath & aFile
         Else
             aFile = fld.SelectedPath & IO.Path.DirectorySeparatorChar & aFile
@@ -331,7 +331,7 @@ Partial Public Class frm_Monitor
         ' array holds slots up to index 1000 and grows for a longer recording.
         ReDim VideoPicture(1000)
         ' Drops the last four characters (".r3v") to get the base name the JPEGs were saved under.
-        aFile = aFile.ToString().Substring(0, Len(aFile.ToString()) - 4)
+        aFile = aFile.Substring(0, Len(aFile) - 4)
 
         Dim i As Integer
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
@@ -477,7 +477,7 @@ Partial Public Class frm_Monitor
         SaveFile = c1.FileName
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
         ' CompareSave receives the distance limits multiplied by ten.
-        Dim isOK As Boolean = CompareSave(depths, CurrentDistanceMin * 10, CurrentDistanceMax * 10, SaveFile, pbStatus)
+        CompareSave(depths, CurrentDistanceMin * 10, CurrentDistanceMax * 10, SaveFile, pbStatus)
         System.Windows.Forms.Cursor.Current = Cursors.Default
     End Sub
 

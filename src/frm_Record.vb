@@ -48,7 +48,6 @@ Public Class frm_Record
         Dim Pfad As String
         Dim Pfad1 As String
         Dim Pfad_Origin As String
-        Dim Anzeigebild As Image
         Dim i As Integer
 
         Dim MaxTiefe As Integer = 10000
@@ -119,7 +118,7 @@ Public Class frm_Record
                 ' The header gives rows, then columns, then the two depth extremes. Rows 0 to 479
                 ' are written, 480 as the header says.
                 PrintLine(datei, "480", "640")
-                PrintLine(datei, MaxTiefe * 1, MinTiefe * 1)
+                PrintLine(datei, MaxTiefe, MinTiefe)
 
                 i = 0
                 Do
@@ -130,7 +129,7 @@ Public Class frm_Record
                         ' pixels write 0 and nearer points are positive. For example, MinTiefe
                         ' 1500 and depth 1200 give 300.
                         If ImageArray(x, i) = 0 Then ImageArray(x, i) = MinTiefe
-                        Print(datei, Int((MinTiefe - (ImageArray(x, i))) * 1))
+                        Print(datei, MinTiefe - ImageArray(x, i))
                         x += 1
                     Loop Until x > 639
 
@@ -140,7 +139,7 @@ Public Class frm_Record
             Case 1
 
                 PrintLine(datei, "240", "320")
-                PrintLine(datei, MaxTiefe * 1, MinTiefe * 1)
+                PrintLine(datei, MaxTiefe, MinTiefe)
 
                 i = 1
                 Do
@@ -148,7 +147,7 @@ Public Class frm_Record
                     x = 0
                     Do
                         If ImageArray(x, i) = 0 Then ImageArray(x, i) = MinTiefe
-                        Print(datei, Int((MinTiefe - (ImageArray(x, i))) * 1))
+                        Print(datei, MinTiefe - ImageArray(x, i))
                         ' Step 2 gives 640 / 2 = 320 columns and rows 1, 3, …, 479 = 240 rows,
                         ' which matches the header.
                         x += 2
@@ -161,7 +160,7 @@ Public Class frm_Record
             Case 2
 
                 PrintLine(datei, "120", "160")
-                PrintLine(datei, MaxTiefe * 1, MinTiefe * 1)
+                PrintLine(datei, MaxTiefe, MinTiefe)
 
                 i = 1
                 Do
@@ -169,7 +168,7 @@ Public Class frm_Record
                     x = 0
                     Do
                         If ImageArray(x, i) = 0 Then ImageArray(x, i) = MinTiefe
-                        Print(datei, Int((MinTiefe - (ImageArray(x, i))) * 1))
+                        Print(datei, MinTiefe - ImageArray(x, i))
                         ' Step 4 gives 160 columns and rows 1, 5, …, 477 = 120 rows.
                         x += 4
                     Loop Until x > 639
@@ -189,22 +188,20 @@ Public Class frm_Record
             MsgBox(ex.Message)
         End Try
 
-        Anzeigebild = Me.imgColor.Image
         Pfad = Trim(frm_Monitor.lblPath.Text) & "1_" & Trim(frm_Monitor.lblRecordsetNumber.Text) & "_0_P.jpg"
 
         Try
             ' Saving a missing image throws into the Catch, so an absent photo only shows a
             ' message.
-            Anzeigebild.Save(Pfad, System.Drawing.Imaging.ImageFormat.Jpeg)
+            Me.imgColor.Image.Save(Pfad, System.Drawing.Imaging.ImageFormat.Jpeg)
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
 
-        Anzeigebild = Me.imgAnzeige.Image
         Pfad = Trim(frm_Monitor.lblPath.Text) & "1_" & Trim(frm_Monitor.lblRecordsetNumber.Text) & "_1_P.jpg"
 
         Try
-            Anzeigebild.Save(Pfad, System.Drawing.Imaging.ImageFormat.Jpeg)
+            Me.imgAnzeige.Image.Save(Pfad, System.Drawing.Imaging.ImageFormat.Jpeg)
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -216,15 +213,15 @@ Public Class frm_Record
             ' The note is prefilled with the balance-board and measurement readings shown on
             ' frm_Monitor, when those are in use.
             If Renrotor.bas_Function.UseBalanceBoard = True Then
-                Outputstring = Outputstring & "Front: " & frm_Monitor.lblBBTL.Text.ToString & "        " & frm_Monitor.lblBBTR.Text.ToString & vbNewLine
-                Outputstring = Outputstring & "Total:   " & frm_Monitor.lblBBTotal.Text.ToString & vbNewLine
-                Outputstring = Outputstring & "Back : " & frm_Monitor.lblBBBL.Text.ToString & "        " & frm_Monitor.lblBBBR.Text.ToString & vbNewLine
-                Outputstring = Outputstring & "COG: Left/Right" & frm_Monitor.cog_horizental.Text.ToString & " Front/Back " & frm_Monitor.cog_vertikal.Text.ToString & vbNewLine
+                Outputstring = Outputstring & "Front: " & frm_Monitor.lblBBTL.Text & "        " & frm_Monitor.lblBBTR.Text & vbNewLine
+                Outputstring = Outputstring & "Total:   " & frm_Monitor.lblBBTotal.Text & vbNewLine
+                Outputstring = Outputstring & "Back : " & frm_Monitor.lblBBBL.Text & "        " & frm_Monitor.lblBBBR.Text & vbNewLine
+                Outputstring = Outputstring & "COG: Left/Right" & frm_Monitor.cog_horizental.Text & " Front/Back " & frm_Monitor.cog_vertikal.Text & vbNewLine
             End If
             If frm_Monitor.grpMeasure.Visible = True Then
-                Outputstring = Outputstring & "LU: " & frm_Monitor.lblLeftUp.Text.ToString & " | U: " & frm_Monitor.lblDiffUp.Text.ToString & " | RU: " & frm_Monitor.lblRightUp.Text.ToString & vbNewLine
-                Outputstring = Outputstring & "    " & frm_Monitor.lblDiffLeft.Text.ToString & "         |          |        " & frm_Monitor.lblDiffRight.Text.ToString & vbNewLine
-                Outputstring = Outputstring & "LD: " & frm_Monitor.lblLeftDown.Text.ToString & " | D: " & frm_Monitor.lblDiffDown.Text.ToString & " | RD:" & frm_Monitor.lblRightDown.Text.ToString & vbNewLine
+                Outputstring = Outputstring & "LU: " & frm_Monitor.lblLeftUp.Text & " | U: " & frm_Monitor.lblDiffUp.Text & " | RU: " & frm_Monitor.lblRightUp.Text & vbNewLine
+                Outputstring = Outputstring & "    " & frm_Monitor.lblDiffLeft.Text & "         |          |        " & frm_Monitor.lblDiffRight.Text & vbNewLine
+                Outputstring = Outputstring & "LD: " & frm_Monitor.lblLeftDown.Text & " | D: " & frm_Monitor.lblDiffDown.Text & " | RD:" & frm_Monitor.lblRightDown.Text & vbNewLine
             End If
 
             frmNote.TextBox.Text = Outputstring
@@ -389,7 +386,7 @@ Public Class frm_Record
         If CRLF Then
             PrintLine(file, "ply")
             PrintLine(file, "format ascii 1.0")
-            PrintLine(file, "comment Created by Renrotor v" & Application.ProductVersion.ToString)
+            PrintLine(file, "comment Created by Renrotor v" & Application.ProductVersion)
             PrintLine(file, "element vertex " & point.ToString)
             PrintLine(file, "property float x")
             PrintLine(file, "property float y")
@@ -398,7 +395,7 @@ Public Class frm_Record
         Else
             Print(file, "ply" & vbLf)
             Print(file, "format ascii 1.0" & vbLf)
-            Print(file, "comment Created by Renrotor v" & Application.ProductVersion.ToString & vbLf)
+            Print(file, "comment Created by Renrotor v" & Application.ProductVersion & vbLf)
             Print(file, "element vertex " & point.ToString & vbLf)
             Print(file, "property float x" & vbLf)
             Print(file, "property float y" & vbLf)
@@ -542,7 +539,7 @@ Public Class frm_Record
         If CRLF Then
             PrintLine(file, "ply")
             PrintLine(file, "format ascii 1.0")
-            PrintLine(file, "comment Created by Renrotor v" & Application.ProductVersion.ToString)
+            PrintLine(file, "comment Created by Renrotor v" & Application.ProductVersion)
             PrintLine(file, "element vertex " & point.ToString)
             PrintLine(file, "property float x")
             PrintLine(file, "property float y")
@@ -554,7 +551,7 @@ Public Class frm_Record
         Else
             Print(file, "ply" & vbLf)
             Print(file, "format ascii 1.0" & vbLf)
-            Print(file, "comment Created by Renrotor v" & Application.ProductVersion.ToString & vbLf)
+            Print(file, "comment Created by Renrotor v" & Application.ProductVersion & vbLf)
             Print(file, "element vertex " & point.ToString & vbLf)
             Print(file, "property float x" & vbLf)
             Print(file, "property float y" & vbLf)
@@ -680,15 +677,12 @@ Public Class frm_Record
     End Sub
 
     Private Sub btnSaveR3D_Click(sender As Object, e As EventArgs) Handles btnSaveR3D.Click
-        Dim Anzeigebild As Image
         Dim PathWOE As String
         Dim SavePath As String
-        Dim Erfolg As Boolean
 
         PathWOE = Trim(frm_Monitor.lblPath.Text) & "1_" & Trim(frm_Monitor.lblRecordsetNumber.Text) & "_P"
 
         SavePath = System.IO.Path.GetDirectoryName(Application.ExecutablePath) & "\Measure3D.dat"
-        Anzeigebild = Me.imgColor.Image
 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
@@ -700,24 +694,22 @@ Public Class frm_Record
         ' CompareSave writes Measure3D.dat, the same file btnSave uses, and drives pbStatus. It
         ' stores the bounds divided by 10, so they are passed times 10, as frm_Monitor does, and
         ' load back as the slider values.
-        Erfolg = Renrotor.bas_Function.CompareSave(depthsCopy, MinDistance * 10, MaxDistance * 10, SavePath, pbStatus)
+        Renrotor.bas_Function.CompareSave(depthsCopy, MinDistance * 10, MaxDistance * 10, SavePath, pbStatus)
         FileCopy(SavePath, PathWOE & ".r3d")
 
         ' The bar is reused as two steps, one for each photo: PathWOE1.jpg is the colour image and
         ' PathWOE2.jpg the main view.
         pbStatus.Value = 1
         pbStatus.Maximum = 2
-        Anzeigebild = Me.imgColor.Image
         Try
-            Anzeigebild.Save(PathWOE & "1.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+            Me.imgColor.Image.Save(PathWOE & "1.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
 
         pbStatus.Value = 2
-        Anzeigebild = Me.imgAnzeige.Image
         Try
-            Anzeigebild.Save(PathWOE & "2.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+            Me.imgAnzeige.Image.Save(PathWOE & "2.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

@@ -106,10 +106,10 @@ Public Class frm_Settings
         BodyScanK.INI.bas_INI_Function.INI_Write_Boolean("Settings", "ExpertDisplay", chkExpertDisplay.Checked)
         ' Text box contents are written as typed, with no numeric check. The load handler reads
         ' these keys back as integers.
-        BodyScanK.INI.bas_INI_Function.INI_Write_String("Distance", "DistanceLowSet1", txtDistanceMin1.Text.ToString)
-        BodyScanK.INI.bas_INI_Function.INI_Write_String("Distance", "DistanceLowSet2", txtDistanceMin2.Text.ToString)
-        BodyScanK.INI.bas_INI_Function.INI_Write_String("Distance", "DistanceHighSet1", txtDistanceMax1.Text.ToString)
-        BodyScanK.INI.bas_INI_Function.INI_Write_String("Distance", "DistanceHighSet2", txtDistanceMax2.Text.ToString)
+        BodyScanK.INI.bas_INI_Function.INI_Write_String("Distance", "DistanceLowSet1", txtDistanceMin1.Text)
+        BodyScanK.INI.bas_INI_Function.INI_Write_String("Distance", "DistanceLowSet2", txtDistanceMin2.Text)
+        BodyScanK.INI.bas_INI_Function.INI_Write_String("Distance", "DistanceHighSet1", txtDistanceMax1.Text)
+        BodyScanK.INI.bas_INI_Function.INI_Write_String("Distance", "DistanceHighSet2", txtDistanceMax2.Text)
         BodyScanK.INI.bas_INI_Function.INI_Write_String("Display", "ProfileSensibility", trkProfile.Value.ToString)
 
 
@@ -117,14 +117,14 @@ Public Class frm_Settings
         ' holds.
         trkProfile.Value = BodyScanK.INI.bas_INI_Function.INI_Read_Integer("Display", "ProfileSensibility", 8)
         BodyScanK.INI.bas_INI_Function.INI_Write_String("Distance", "Units", cmbUnits.SelectedIndex.ToString)
-        BodyScanK.INI.bas_INI_Function.INI_Write_String("Settings", "SmoothCount", txtSmoothCount.Text.ToString)
+        BodyScanK.INI.bas_INI_Function.INI_Write_String("Settings", "SmoothCount", txtSmoothCount.Text)
         BodyScanK.INI.bas_INI_Function.INI_Write_Boolean("Settings", "AdvanceFullscreenFunctions", chkShowAdvanceVollbild.Checked)
         BodyScanK.INI.bas_INI_Function.INI_Write_Boolean("Settings", "FullscreenShowFlash", chkShowFlash.Checked)
         BodyScanK.INI.bas_INI_Function.INI_Write_Boolean("Settings", "FullscreenBMIFlash", chkFlash.Checked)
-        BodyScanK.INI.bas_INI_Function.INI_Write_String("Settings", "AutoReStart", txtAutoStart.Text.ToString)
-        BodyScanK.INI.bas_INI_Function.INI_Write_String("Settings", "BMIReportAuto", txtAutoBMIReport.Text.ToString)
-        BodyScanK.INI.bas_INI_Function.INI_Write_String("Settings", "BMIReportDisplay", txtAutoBMIDisplay.Text.ToString)
-        BodyScanK.INI.bas_INI_Function.INI_Write_String("Settings", "BMIReportPromille", txtPromille.Text.ToString)
+        BodyScanK.INI.bas_INI_Function.INI_Write_String("Settings", "AutoReStart", txtAutoStart.Text)
+        BodyScanK.INI.bas_INI_Function.INI_Write_String("Settings", "BMIReportAuto", txtAutoBMIReport.Text)
+        BodyScanK.INI.bas_INI_Function.INI_Write_String("Settings", "BMIReportDisplay", txtAutoBMIDisplay.Text)
+        BodyScanK.INI.bas_INI_Function.INI_Write_String("Settings", "BMIReportPromille", txtPromille.Text)
         BodyScanK.INI.bas_INI_Function.INI_Write_Boolean("Settings", "DisplayMirror", chkMirror.Checked)
         BodyScanK.INI.bas_INI_Function.INI_Write_Boolean("Settings", "DisplayFlip", chkFlip.Checked)
 

@@ -559,11 +559,11 @@ Public Class frm_Vollbild
                 ' Text without both "|" separators is dropped. The clipboard is already cleared at
                 ' this point.
                 If lng_Pos < 0 Then Exit Sub
-                var_Kg = Trim(var_Clipboard.Substring(0, lng_Pos).ToString)
+                var_Kg = Trim(var_Clipboard.Substring(0, lng_Pos))
                 var_Clipboard = Trim(var_Clipboard.Substring(lng_Pos + 1, var_Clipboard.Length - lng_Pos - 1))
                 lng_Pos = var_Clipboard.IndexOf("|")
                 If lng_Pos < 0 Then Exit Sub
-                var_Hoehe = Trim(var_Clipboard.Substring(0, lng_Pos).ToString)
+                var_Hoehe = Trim(var_Clipboard.Substring(0, lng_Pos))
                 var_Clipboard = Trim(var_Clipboard.Substring(lng_Pos + 1, var_Clipboard.Length - lng_Pos - 1))
                 var_BMI = Format(Val(var_Clipboard), "0.0")
                 diet_bmi = var_BMI
