@@ -425,9 +425,8 @@ Partial Public Class frm_Monitor
                 ' stellt ein array, das die letzten y-testwerte in Schwerpunktdarstellung enthält
                 Static HistoryY(50) As Integer
 
-                ' Starts as Nothing, which +1 turns into 1, so the first write goes to slot 1 and
-                ' slot 0 is never used.
-                Static HistoryIndex As Object
+                ' Starts at 0, so the first write goes to slot 1 and slot 0 is never used.
+                Static HistoryIndex As Integer
 
                 ' Read on every tick, so a change in the INI takes effect at once; the default 250
                 ' gives a factor of 2.5.

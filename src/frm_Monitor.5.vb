@@ -639,21 +639,18 @@ Partial Public Class frm_Monitor
 
         Dim index = 0
         Dim i = 0
-        Dim byteIndex = 0
 
         While i < rawDepths.Length AndAlso index < depthsArray.Length
             ' The index is raised before the write, so slot 0 stays 0 and the data starts at index
             ' 1 of an array with Height * Width + 1 slots.
             index += 1
 
-            Dim player = rawDepths(i) And &H7
             ' extract distance
             Dim distance = CInt(rawDepths(i)) >> 3
 
             depthsArray(index) = CShort(distance)
 
             i += 1
-            byteIndex += 4
         End While
         Return depthsArray
     End Function

@@ -23,7 +23,7 @@ Public Class frm_Vollbild
     ''' current imgDisplay image.
     ''' </summary>
     Public PictureProfile As Integer = 0
-    Private Sub frmVollbild_FormClosed(sender As System.Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frm_Vollbild_FormClosed(sender As System.Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Cancels a pending auto-report and auto restart, and clears the clipboard so
         ' weight/height/BMI text is not read again after closing.
         btnReport.Tag = -1
@@ -32,7 +32,7 @@ Public Class frm_Vollbild
         frm_Vollbild_IsVisible = False
     End Sub
 
-    Private Sub frmVollbild_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_Vollbild_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ' In diet_insoles mode the save and picture buttons are hidden and the split (Multi) view
         ' is forced on. btnMulti_Click toggles, so it is only called while PictureMulti is False.
         If diet_insoles Then

@@ -668,7 +668,7 @@ Namespace Renrotor
                     gefundeneNummer = Right(GefundeneDatei, Len(GefundeneDatei) - Len("1_"))
                     gefundeneNummer = Left(gefundeneNummer, InStr(gefundeneNummer, "_") - 1)
 
-                    If Val(gefundeneNummer) > Val(HighestNumber) Then
+                    If Val(gefundeneNummer) > HighestNumber Then
                         HighestNumber = Val(gefundeneNummer)
                     End If
 
@@ -854,11 +854,11 @@ Namespace Renrotor
             Dim Mitte_x As Integer = MeszachsenX / 2
             Dim Mitte_y As Integer = MeszachsenY / 2
 
-            Dim Kinect_Winkel_y As Integer = 57
-            Dim Kinect_Winkel_x As Integer = 48
+            Dim Kinect_Winkel_x As Integer = 57
+            Dim Kinect_Winkel_y As Integer = 48
 
-            Dim scaleTan_X As Double = System.Math.Tan(Kinect_Winkel_y / 2 * (System.Math.PI / 180))
-            Dim scaleTan_Y As Double = System.Math.Tan(Kinect_Winkel_x / 2 * (System.Math.PI / 180))
+            Dim scaleTan_X As Double = System.Math.Tan(Kinect_Winkel_x / 2 * (System.Math.PI / 180))
+            Dim scaleTan_Y As Double = System.Math.Tan(Kinect_Winkel_y / 2 * (System.Math.PI / 180))
 
             GetXYZ.x = Depth * scaleTan_X * (PixelNumber / Mitte_x)
             GetXYZ.y = Depth * scaleTan_Y * (lineNumber / Mitte_y)
